@@ -1,0 +1,51 @@
+Imports System.Reflection
+
+''' <summary>
+''' While it lives, closes every modal window that a job opens (message boxes and file dialogs), as
+''' a user pressing Cancel would, and keeps the message boxes' texts.
+''' </summary>
+Friend Class Dialogs
+    Implements IDisposable
+
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly oTimer As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        AddHandler oTimer.Tick, AddressOf CloseModalWindows
+        oTimer.Start()
+    End Sub
+
+    Private Sub CloseModalWindows(sender As Object, e As EventArgs)
+        For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not oForm.Modal Then Continue For
+            Dim oText As FieldInfo = oForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If oText IsNot Nothing Then Messages.Add(CStr(oText.GetValue(oForm)))
+            oForm.Close()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        oTimer.Dispose()
+    End Sub
+End Class
+
+Friend Module Drive
+    ''' <summary>Calls a form's own (often private) method by name, as its event wiring would.</summary>
+    Public Function CallPrivate(oTarget As Object, sName As String, ParamArray oArgs() As Object) As Object
+        Return oTarget.GetType().GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(oTarget, oArgs)
+    End Function
+
+    ''' <summary>Runs a job with the dialogs closer on and returns the messages it showed.</summary>
+    Public Function Messages(oJob As Action) As List(Of String)
+        Using oDialogs As New Dialogs
+            oJob()
+            Return oDialogs.Messages
+        End Using
+    End Function
+
+    Public Function TempFile(sName As String, ParamArray sLines() As String) As String
+        Dim sPath As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "_" & sName)
+        If sLines.Length > 0 Then IO.File.WriteAllLines(sPath, sLines)
+        Return sPath
+    End Function
+End Module
