@@ -43,6 +43,13 @@ Friend Module Drive
         End Using
     End Function
 
+    ''' <summary>Loads a written FloXML file for XPath queries.</summary>
+    Public Function LoadXml(sPath As String) As Xml.XmlDocument
+        Dim oDoc As New Xml.XmlDocument
+        oDoc.Load(sPath)
+        Return oDoc
+    End Function
+
     Public Function TempFile(sName As String, ParamArray sLines() As String) As String
         Dim sPath As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "_" & sName)
         If sLines.Length > 0 Then IO.File.WriteAllLines(sPath, sLines)

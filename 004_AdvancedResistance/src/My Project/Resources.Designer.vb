@@ -1,0 +1,22 @@
+Namespace My.Resources
+
+    ''' <summary>The project's images (blank placeholders), by name.</summary>
+    <Global.Microsoft.VisualBasic.HideModuleName()>
+    Friend Module Resources
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("AdvancedResistance.Resources", GetType(Resources).Assembly)
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property fEqn() As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("fEqn"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+
+End Namespace
