@@ -174,9 +174,7 @@ Public Class FloXML74
         Add(xmldoc, oGeom, "material", sMaterial)
         Add(xmldoc, oGeom, "localized_grid", bLocalizedGrid)
         Add(xmldoc, oGeom, "ignore", bIgnore)
-        Add(xmldoc, oGeom, "x_grid_constraint", sXGrid)
-        Add(xmldoc, oGeom, "y_grid_constraint", sYGrid)
-        Add(xmldoc, oGeom, "z_grid_constraint", sZGrid)
+        AddGrids(xmldoc, oGeom, sXGrid, sYGrid, sZGrid)
         oGeom.appendChild(xmldoc.createElement("geometry"))
     End Sub
 
@@ -219,9 +217,7 @@ Public Class FloXML74
         Add(xmldoc, oGeom, "radiation", sRadiation)
         Add(xmldoc, oGeom, "surface_exchange", sSurfaceExchange)
         Add(xmldoc, oGeom, "surface_exchange_sides", sSurfaceExchangeSides)
-        Add(xmldoc, oGeom, "x_grid_constraint", sXGrid)
-        Add(xmldoc, oGeom, "y_grid_constraint", sYGrid)
-        Add(xmldoc, oGeom, "z_grid_constraint", sZGrid)
+        AddGrids(xmldoc, oGeom, sXGrid, sYGrid, sZGrid)
     End Sub
 
     ''' <summary>A source using the source attribute sSource, collapsed onto the face and side given.</summary>
@@ -247,6 +243,119 @@ Public Class FloXML74
         Add(xmldoc, oGeom, "resistance", sResistance)
         Add(xmldoc, oGeom, "collapse_direction", sCollapseDirection)
         Add(xmldoc, oGeom, "face_position", sFacePosition)
+    End Sub
+
+    ''' <summary>Writes every row of a flow / pressure curve array as a curve point.</summary>
+    Private Sub AddCurve(xmldoc As DOMDocument60, oParent As IXMLDOMNode, ByVal oCurve As Object)
+        Dim oNode As IXMLDOMNode = oParent.appendChild(xmldoc.createElement("fan_curve"))
+        For lRow As Long = LBound(oCurve, 1) To UBound(oCurve, 1)
+            Add(xmldoc, oNode, "curve_point", {oCurve(lRow, LBound(oCurve, 2)), oCurve(lRow, LBound(oCurve, 2) + 1)}, "volume_flow", "pressure")
+        Next
+    End Sub
+
+    ''' <summary>A recirculation device: its power, the curve's largest pressure and flow, and the curve.</summary>
+    Public Sub gRecirc(xmldoc As DOMDocument60, ByVal sRecircNm As String, ByVal dPower As Double, ByVal dMaxPressure As Double, ByVal dMaxFlow As Double,
+                       ByVal oCurve As Object, ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double, ByVal sHost As String)
+        Dim oGeom As IXMLDOMNode = NewGeometry(xmldoc, "recirculation_device", sRecircNm, sHost)
+        Add(xmldoc, oGeom, "position", {dX, dY, dZ}, "x", "y", "z")
+        Add(xmldoc, oGeom, "power", dPower)
+        Add(xmldoc, oGeom, "max_pressure", dMaxPressure)
+        Add(xmldoc, oGeom, "max_flow", dMaxFlow)
+        AddCurve(xmldoc, oGeom, oCurve)
+    End Sub
+
+    ''' <summary>
+    ''' A supply (bSupply True) or extract of the recirculation device sRecircNm, in the top-level
+    ''' geometry, with its velocity profile ("normal" or "sheared"), flow direction, the side of the
+    ''' maximum velocity and the shear model.
+    ''' </summary>
+    Public Sub gSupplyExtract(xmldoc As DOMDocument60, ByVal sRecircNm As String, ByVal sName As String, ByVal bIgnore As Boolean, ByVal bSupply As Boolean,
+                              ByVal bActive As Boolean, ByVal dXSize As Double, ByVal dYSize As Double, ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double,
+                              ByVal oOrientation As Object, ByVal sProfile As String, ByVal sDirection As String, ByVal sMaxVelocitySide As String, ByVal sShearModel As String)
+        Dim oGeom As IXMLDOMNode = NewGeometry(xmldoc, If(bSupply, "supply", "extract"), sName, "")
+        Add(xmldoc, oGeom, "recirculation_device", sRecircNm)
+        Add(xmldoc, oGeom, "position", {dX, dY, dZ}, "x", "y", "z")
+        Add(xmldoc, oGeom, "size", {dXSize, dYSize}, "x", "y")
+        AddOrientation(xmldoc, oGeom, oOrientation)
+        Add(xmldoc, oGeom, "ignore", bIgnore)
+        Add(xmldoc, oGeom, "active", bActive)
+        Add(xmldoc, oGeom, "velocity_profile", sProfile)
+        Add(xmldoc, oGeom, "direction", sDirection)
+        Add(xmldoc, oGeom, "max_velocity_side", sMaxVelocitySide)
+        Add(xmldoc, oGeom, "shear_model", sShearModel)
+    End Sub
+
+    ''' <summary>A hole through the cuboid named sCuboidNm, cut in direction sDirection.</summary>
+    Public Sub gHoleCub(xmldoc As DOMDocument60, ByVal sCuboidNm As String, ByVal sHoleNm As String, ByVal sDirection As String, ByVal dX As Double, ByVal dY As Double,
+                        ByVal dXSize As Double, ByVal dYSize As Double, ByVal sHoleType As String, ByVal sAppliesTo As String, ByVal sFacePosition As String,
+                        ByVal dDepth As Double, ByVal sResistance As String)
+        Dim oHole As IXMLDOMNode = xmldoc.selectSingleNode("//cuboid[name='" & sCuboidNm & "']").appendChild(xmldoc.createElement("hole"))
+        Add(xmldoc, oHole, "name", sHoleNm)
+        Add(xmldoc, oHole, "direction", sDirection)
+        Add(xmldoc, oHole, "position", {dX, dY}, "x", "y")
+        Add(xmldoc, oHole, "size", {dXSize, dYSize}, "x", "y")
+        Add(xmldoc, oHole, "hole_type", sHoleType)
+        Add(xmldoc, oHole, "applies_to", sAppliesTo)
+        Add(xmldoc, oHole, "face_position", sFacePosition)
+        Add(xmldoc, oHole, "depth", dDepth)
+        Add(xmldoc, oHole, "resistance", sResistance)
+    End Sub
+
+    ''' <summary>A cylinder along z; sFacets is its facet count as text, for example "12 facets".</summary>
+    Public Sub gCylinder(xmldoc As DOMDocument60, ByVal sCylNm As String, ByVal dRadius As Double, ByVal dHeight As Double, ByVal sFacets As String,
+                         ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double, ByVal sMaterial As String, ByVal dPower As Double, ByVal sThermal As String,
+                         ByVal bIgnore As Boolean, ByVal sSurface As String, ByVal sRadiation As String, ByVal sXGrid As String, ByVal sYGrid As String, ByVal sZGrid As String,
+                         ByVal sHost As String, ByVal oOrientation As Object)
+        Dim oGeom As IXMLDOMNode = NewGeometry(xmldoc, "cylinder", sCylNm, sHost)
+        Add(xmldoc, oGeom, "position", {dX, dY, dZ}, "x", "y", "z")
+        Add(xmldoc, oGeom, "radius", dRadius)
+        Add(xmldoc, oGeom, "height", dHeight)
+        Add(xmldoc, oGeom, "facets", sFacets)
+        AddOrientation(xmldoc, oGeom, oOrientation)
+        AddSolid(xmldoc, oGeom, sMaterial, dPower, sThermal, "", sSurface, "", sRadiation, "", "", sXGrid, sYGrid, sZGrid)
+        Add(xmldoc, oGeom, "ignore", bIgnore)
+    End Sub
+
+    ''' <summary>
+    ''' An enclosure with walls dWallThickness thick; oSides holds the settings of its low and high
+    ''' x, y and z sides in that order.
+    ''' </summary>
+    Public Sub gEnclosure(xmldoc As DOMDocument60, ByVal sEncNm As String, ByVal dXSize As Double, ByVal dYSize As Double, ByVal dZSize As Double,
+                          ByVal dWallThickness As Double, ByVal sWallType As String, ByVal bActive As Boolean, ByVal sSurface As String, ByVal oSides As Object,
+                          ByVal sMaterial As String, ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double, ByVal sHost As String,
+                          ByVal bLocalizedGrid As Boolean, ByVal bIgnore As Boolean, ByVal sXGrid As String, ByVal sYGrid As String, ByVal sZGrid As String,
+                          ByVal oOrientation As Object)
+        Dim oGeom As IXMLDOMNode = NewGeometry(xmldoc, "enclosure", sEncNm, sHost)
+        AddBox(xmldoc, oGeom, dXSize, dYSize, dZSize, dX, dY, dZ)
+        AddOrientation(xmldoc, oGeom, oOrientation)
+        Add(xmldoc, oGeom, "wall_thickness", dWallThickness)
+        Add(xmldoc, oGeom, "wall_type", sWallType)
+        Add(xmldoc, oGeom, "active", bActive)
+        Add(xmldoc, oGeom, "surface", sSurface)
+        Add(xmldoc, oGeom, "sides", oSides, "low_x", "high_x", "low_y", "high_y", "low_z", "high_z")
+        Add(xmldoc, oGeom, "material", sMaterial)
+        Add(xmldoc, oGeom, "localized_grid", bLocalizedGrid)
+        Add(xmldoc, oGeom, "ignore", bIgnore)
+        AddGrids(xmldoc, oGeom, sXGrid, sYGrid, sZGrid)
+    End Sub
+
+    ''' <summary>A region that applies the three grid constraints named to its box.</summary>
+    Public Sub gRegion(xmldoc As DOMDocument60, ByVal sRegionNm As String, ByVal dXSize As Double, ByVal dYSize As Double, ByVal dZSize As Double,
+                       ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double, ByVal bActive As Boolean, ByVal bLocalizedGrid As Boolean, ByVal bIgnore As Boolean,
+                       ByVal sXGrid As String, ByVal sYGrid As String, ByVal sZGrid As String, ByVal sHost As String)
+        Dim oGeom As IXMLDOMNode = NewGeometry(xmldoc, "region", sRegionNm, sHost)
+        AddBox(xmldoc, oGeom, dXSize, dYSize, dZSize, dX, dY, dZ)
+        Add(xmldoc, oGeom, "active", bActive)
+        Add(xmldoc, oGeom, "localized_grid", bLocalizedGrid)
+        Add(xmldoc, oGeom, "ignore", bIgnore)
+        AddGrids(xmldoc, oGeom, sXGrid, sYGrid, sZGrid)
+    End Sub
+
+    ''' <summary>The grid constraints an element uses along x, y and z.</summary>
+    Private Sub AddGrids(xmldoc As DOMDocument60, oGeom As IXMLDOMNode, ByVal sXGrid As String, ByVal sYGrid As String, ByVal sZGrid As String)
+        Add(xmldoc, oGeom, "x_grid_constraint", sXGrid)
+        Add(xmldoc, oGeom, "y_grid_constraint", sYGrid)
+        Add(xmldoc, oGeom, "z_grid_constraint", sZGrid)
     End Sub
 
 #End Region

@@ -3,12 +3,15 @@ Imports AdvancedResistance
 
 Public Class AdvancedResistanceTests
 
-    Private Shared Function Loaded(ParamArray sLines() As String) As Form1
+    ' What the last Browse showed.
+    Private oLoadMessages As List(Of String)
+
+    ''' <summary>A shown form after Browse chose a CSV file of these lines.</summary>
+    Private Function Loaded(ParamArray sLines() As String) As Form1
         Dim oForm As New Form1
         oForm.Show()
-        Dim sCSV As String = TempFile("drop.csv", sLines)
-        oForm.TBCSV.Text = sCSV
-        CallPrivate(oForm, "PlotData", sCSV)
+        oForm.OpenCSV.FileName = TempFile("drop.csv", sLines)
+        oLoadMessages = Messages(Sub() oForm.btnCSV.PerformClick())
         Return oForm
     End Function
 
@@ -21,6 +24,7 @@ Public Class AdvancedResistanceTests
         Using oForm As Form1 = Loaded(sCurve)
             Assert.Equal("5.43E+05", oForm.TBAcoeff.Text)
             Assert.Equal("17.22", oForm.TBBcoeff.Text)
+            Assert.Empty(oLoadMessages)
             Assert.Equal(4, oForm.ChartPvsV.Series(0).Points.Count)
             Assert.Equal(50.0F, oForm.ChartPvsV.Series(1).Points(2).Y, 2)
             Assert.Equal(200.0, oForm.ChartPvsV.ChartAreas(0).AxisY.Maximum, 6)
@@ -47,8 +51,8 @@ Public Class AdvancedResistanceTests
     <InlineData("insufficient data points in file", "0,0")>
     <InlineData("Not a comma delimited file.", "0,0", "1;15")>
     Public Sub Browse_RefusesAFileItCannotFit(sMessage As String, ParamArray sLines() As String)
-        Dim oForm As Form1 = Nothing
-        Assert.Equal({sMessage}, Messages(Sub() oForm = Loaded(sLines)))
+        Dim oForm As Form1 = Loaded(sLines)
+        Assert.Equal({sMessage}, oLoadMessages)
         Assert.Equal("", oForm.TBCSV.Text)
         Assert.Equal("", oForm.TBAcoeff.Text)
         oForm.Dispose()

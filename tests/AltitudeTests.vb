@@ -56,8 +56,8 @@ Public Class AltitudeTests
         Using oForm As Form1 = Shown()
             Dim sCSV As String = TempFile("fan.csv", "Flow,Pressure", "0,437", "0.02,300", "0.043,0")
             oForm.TBHAPlot.Text = "0.5807"
-            oForm.TBCSV.Text = sCSV
-            CallPrivate(oForm, "PlotData", sCSV)
+            oForm.OpenCSV.FileName = sCSV
+            Assert.Empty(Messages(Sub() oForm.btnCSV.PerformClick()))
             With oForm.ChartPvsV
                 Assert.Equal(3, .Series(0).Points.Count)
                 Assert.Equal(3, .Series(2).Points.Count)
