@@ -160,6 +160,24 @@ Public Class FloXML74
         Add(xmldoc, oAtt, "index", dIndex)
     End Sub
 
+    ''' <summary>
+    ''' A source attribute with one option: sAppliesTo (for example "x_velocity") set to dValue, of
+    ''' type fixed when bFixed is True and total otherwise.
+    ''' </summary>
+    Public Sub aSource(xmldoc As DOMDocument60, ByVal sSrcNm As String, ByVal sAppliesTo As String, ByVal dValue As Double, ByVal dLinearCoeff As Double,
+                       ByVal dPowerCoeff As Double, ByVal bFixed As Boolean, ByVal sTransient As String, ByVal sNotes As String)
+        Dim oAtt As IXMLDOMNode = NewAttribute(xmldoc, "sources", "source_att", sSrcNm)
+        If oAtt Is Nothing Then Exit Sub
+        Dim oOption As IXMLDOMNode = oAtt.appendChild(xmldoc.createElement("source_options")).appendChild(xmldoc.createElement("option"))
+        Add(xmldoc, oOption, "applies_to", sAppliesTo)
+        Add(xmldoc, oOption, "type", If(bFixed, "fixed", "total"))
+        Add(xmldoc, oOption, "value", dValue)
+        Add(xmldoc, oOption, "linear_coefficient", dLinearCoeff)
+        Add(xmldoc, oOption, "power_coefficient", dPowerCoeff)
+        Add(xmldoc, oOption, "transient", sTransient)
+        Add(xmldoc, oOption, "notes", sNotes)
+    End Sub
+
 #End Region
 
 #Region "Geometry"
@@ -356,6 +374,34 @@ Public Class FloXML74
         Add(xmldoc, oGeom, "x_grid_constraint", sXGrid)
         Add(xmldoc, oGeom, "y_grid_constraint", sYGrid)
         Add(xmldoc, oGeom, "z_grid_constraint", sZGrid)
+    End Sub
+
+    ''' <summary>
+    ''' A fan of size dXSize by dYSize and dDepth deep, with the curve's largest flow and pressure,
+    ''' its modelling level, the curve, and its rotation by dAngle degrees about sRotationAxis.
+    ''' </summary>
+    Public Sub gFan(xmldoc As DOMDocument60, ByVal sFanNm As String, ByVal dMaxFlow As Double, ByVal bFixedFlow As Boolean, ByVal bDerating As Boolean,
+                    ByVal dMaxPressure As Double, ByVal sModelLevel As String, ByVal dXSize As Double, ByVal dYSize As Double, ByVal dDepth As Double,
+                    ByVal dHubDiameter As Double, ByVal oCurve As Object, ByVal dPower As Double, ByVal bSwirl As Boolean, ByVal bActive As Boolean,
+                    ByVal dSwirlSpeed As Double, ByVal bIgnore As Boolean, ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double,
+                    ByVal sRotationAxis As String, ByVal dAngle As Double, ByVal oOrientation As Object, ByVal sHost As String)
+        Dim oGeom As IXMLDOMNode = NewGeometry(xmldoc, "fan", sFanNm, sHost)
+        AddBox(xmldoc, oGeom, dXSize, dYSize, dDepth, dX, dY, dZ)
+        AddOrientation(xmldoc, oGeom, oOrientation)
+        Add(xmldoc, oGeom, "max_flow", dMaxFlow)
+        Add(xmldoc, oGeom, "fixed_flow", bFixedFlow)
+        Add(xmldoc, oGeom, "derating", bDerating)
+        Add(xmldoc, oGeom, "max_pressure", dMaxPressure)
+        Add(xmldoc, oGeom, "modeling_level", sModelLevel)
+        Add(xmldoc, oGeom, "hub_diameter", dHubDiameter)
+        AddCurve(xmldoc, oGeom, oCurve)
+        Add(xmldoc, oGeom, "power", dPower)
+        Add(xmldoc, oGeom, "swirl", bSwirl)
+        Add(xmldoc, oGeom, "active", bActive)
+        Add(xmldoc, oGeom, "swirl_speed", dSwirlSpeed)
+        Add(xmldoc, oGeom, "ignore", bIgnore)
+        Add(xmldoc, oGeom, "rotation_axis", sRotationAxis)
+        Add(xmldoc, oGeom, "rotation_angle", dAngle)
     End Sub
 
 #End Region

@@ -3,15 +3,9 @@ Imports Altitude
 
 Public Class AltitudeTests
 
-    Private Shared Function Shown() As Form1
-        Dim oForm As New Form1
-        oForm.Show()
-        Return oForm
-    End Function
-
     <Fact>
     Public Sub Calculate_FillsDensitiesAndPressures()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.btnCalc.PerformClick()
             ' 10000 m at 30 degC: sea level 101325 / (287 * 303.15), isothermal factor exp(-98100 / 87004.05).
             Assert.Equal(1.164601, CDbl(oForm.TBSLPlot.Text), 6)
@@ -27,7 +21,7 @@ Public Class AltitudeTests
     <InlineData(20000, -56.46, 5493.0)>
     <InlineData(30000, -41.51, 1158.0)>
     Public Sub Calculate_UsesTheStandardAtmosphereBandOfTheAltitude(dAlt As Double, dTemp As Double, dPress As Double)
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.TBAlt.Text = dAlt
             oForm.btnCalc.PerformClick()
             Assert.Equal(dTemp, CDbl(oForm.TBCACT.Text), 6)
@@ -42,7 +36,7 @@ Public Class AltitudeTests
     <InlineData("-1", "30", "Altitude must be greater than or equal to 0m")>
     <InlineData("1000", "-274", "Temperature must be greater than or equal to -273.15 degC")>
     Public Sub Calculate_RejectsImpossibleInputs(sAlt As String, sTemp As String, sMessage As String)
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.TBAlt.Text = sAlt
             oForm.TBTIn.Text = sTemp
             Assert.Equal({sMessage}, Messages(Sub() oForm.btnCalc.PerformClick()))
@@ -53,7 +47,7 @@ Public Class AltitudeTests
 
     <Fact>
     Public Sub Browse_PlotsTheCurveAndItsScaledCopy()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             Dim sCSV As String = TempFile("fan.csv", "Flow,Pressure", "0,437", "0.02,300", "0.043,0")
             oForm.TBHAPlot.Text = "0.5807"
             oForm.OpenCSV.FileName = sCSV
@@ -73,7 +67,7 @@ Public Class AltitudeTests
 
     <Fact>
     Public Sub Browse_WithoutDensitiesPlotsOnlyTheCurveFromAHeaderlessFile()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.TBSLPlot.Text = ""
             CallPrivate(oForm, "PlotData", TempFile("fan.csv", "0,120", "1.5,0"))
             Assert.Equal(2, oForm.ChartPvsV.Series(0).Points.Count)
@@ -86,7 +80,7 @@ Public Class AltitudeTests
     <InlineData("", "0,100")>
     <InlineData("Not a comma delimited file.", "0,100", "0.5 80")>
     Public Sub Browse_ClearsThePathOfAFileItCannotRead(sMessage As String, ParamArray sLines() As String)
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             Dim sCSV As String = TempFile("bad.csv", sLines)
             oForm.TBCSV.Text = sCSV
             Dim oShown As List(Of String) = Messages(Sub() CallPrivate(oForm, "PlotData", sCSV))
@@ -98,7 +92,7 @@ Public Class AltitudeTests
 
     <Fact>
     Public Sub PlotHighAltitudeCurve_ReplotsWithTheCalculatedDensities()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             Dim sCSV As String = TempFile("fan.csv", "0,200", "0.02,100")
             oForm.TBCSV.Text = sCSV
             oForm.btnCalc.PerformClick()
@@ -110,7 +104,7 @@ Public Class AltitudeTests
 
     <Fact>
     Public Sub ExportFanCurve_WritesTheScaledCurveToTheChosenFile()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.TBCSV.Text = TempFile("fan.csv", "Flow,Pressure", "0,200", "0.02,100")
             oForm.TBSLPlot.Text = "1.2"
             oForm.TBHAPlot.Text = "0.6"
@@ -123,7 +117,7 @@ Public Class AltitudeTests
 
     <Fact>
     Public Sub ExportFanCurve_AsksForACurveFirst()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             Dim sOut As String = TempFile("out.csv")
             oForm.SaveCSV.FileName = sOut
             Assert.Equal({"Need to load fan curve prior to export."}, Messages(Sub() oForm.btnExport.PerformClick()))
@@ -133,7 +127,7 @@ Public Class AltitudeTests
 
     <Fact>
     Public Sub Reset_ClearsOutputsAndRestoresInputs()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.TBAlt.Text = "2000"
             oForm.TBTIn.Text = "5"
             oForm.btnCalc.PerformClick()

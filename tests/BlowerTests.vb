@@ -3,17 +3,11 @@ Imports Blower
 
 Public Class BlowerTests
 
-    Private Shared Function Shown() As Form1
-        Dim oForm As New Form1
-        oForm.Show()
-        Return oForm
-    End Function
-
     Private Shared ReadOnly sCurve() As String = {"Flow,Pressure", "0,120", "0.004,80", "0.009,0"}
 
     <Fact>
     Public Sub Browse_PutsTheChosenCurveInThePathBox()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             Dim sCSV As String = TempFile("blower.csv", sCurve)
             oForm.OpenCSV.FileName = sCSV
             Assert.Empty(Messages(Sub() oForm.BtnCSV.PerformClick()))
@@ -27,7 +21,7 @@ Public Class BlowerTests
     <InlineData("Single", "RBL", "RBC", "RBDY", "m", "sheared", "low", "constant", 1)>
     Public Sub GenerateFloXML_WritesTheBlowerModel(sConfig As String, sProfileButton As String, sShearButton As String, sDuctButton As String, sUnit As String,
                                                    sProfile As String, sSide As String, sShear As String, iInlets As Integer)
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.CBConfig.Text = sConfig
             oForm.CBUnit.Text = sUnit
             For Each sButton As String In {sProfileButton, sShearButton, sDuctButton}
@@ -65,7 +59,7 @@ Public Class BlowerTests
     <InlineData("insufficient data points in file", "0,120")>
     <InlineData("", "0,120", "0.009,0")>
     Public Sub GenerateFloXML_WritesNothingWithoutACurveOrWhenCancelled(sMessage As String, ParamArray sLines() As String)
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             Dim sCSV As String = TempFile("blower.csv", sLines)
             oForm.TBCSV.Text = If(sLines(0) = "", sCSV & ".missing", sCSV)
             Assert.Equal(If(sMessage = "", {}, {sMessage}), Messages(Sub() oForm.BtnXML.PerformClick()))

@@ -30,6 +30,13 @@ Friend Class Dialogs
 End Class
 
 Friend Module Drive
+    ''' <summary>A new program form, shown as the program's start shows it.</summary>
+    Public Function Shown(Of TForm As {Form, New})() As TForm
+        Dim oForm As New TForm
+        oForm.Show()
+        Return oForm
+    End Function
+
     ''' <summary>Calls a form's own (often private) method by name, as its event wiring would.</summary>
     Public Function CallPrivate(oTarget As Object, sName As String, ParamArray oArgs() As Object) As Object
         Return oTarget.GetType().GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(oTarget, oArgs)

@@ -3,15 +3,9 @@ Imports SpinningDisc
 
 Public Class SpinningDiscTests
 
-    Private Shared Function Shown() As Form1
-        Dim oForm As New Form1
-        oForm.Show()
-        Return oForm
-    End Function
-
     <Fact>
     Public Sub GenerateFloXML_WritesTheDiscModel()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.CBFAC.Text = "16"
             Dim sOut As String = TempFile("disc.xml")
             oForm.CreateSpinningDisc("DVD_1600RPM", sOut)
@@ -44,7 +38,7 @@ Public Class SpinningDiscTests
 
     <Fact>
     Public Sub GenerateFloXML_ConvertsLengthsToMetres()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.CBUnit.Text = "in"
             Dim sOut As String = TempFile("disc.xml")
             oForm.CreateSpinningDisc("disc", sOut)
@@ -54,7 +48,7 @@ Public Class SpinningDiscTests
 
     <Fact>
     Public Sub GenerateFloXML_RejectsAFacetCountThatIsNotAMultipleOf4()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.CBFAC.Text = "18"
             Dim sOut As String = TempFile("disc.xml")
             Assert.Equal({"Number of Facets must be a integer multiple of 4"}, Messages(Sub() oForm.CreateSpinningDisc("disc", sOut)))
@@ -64,7 +58,7 @@ Public Class SpinningDiscTests
 
     <Fact>
     Public Sub GenerateFloXML_ProposesTheRpmNameAndWritesNothingWhenCancelled()
-        Using oForm As Form1 = Shown()
+        Using oForm As Form1 = Shown(Of Form1)()
             oForm.TBRot.Text = "2400"
             Assert.Empty(Messages(Sub() oForm.btnXML.PerformClick()))
             Assert.Equal("DVD_2400RPM", IO.Path.GetFileName(oForm.SaveFloXML.FileName))

@@ -200,7 +200,7 @@ Public Class AngFan
     ''' row must not come first.
     ''' </summary>
     Public Sub Fan_4FacetCowl(ByVal oXML As DOMDocument60, ByVal dOd As Double, ByVal dHD As Double, ByVal dDpth As Double, ByVal dAng As Double, ByVal nStps As Long)
-        Dim oFlo As New FloXML73()
+        Dim oFlo As New FloXML74()
         Dim Points As Object, CntrCntr As Long
         Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double
         Dim dYCont As Double, dXCont As Double, dZCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
@@ -439,7 +439,7 @@ Public Class AngFan
                                   ByVal dAng As Double, ByVal nStps As Long, ByVal bSwirl As Boolean, ByVal dEstVolRate As Double, _
                                   ByVal vFC As Object, ByVal dSwirlVel As Double, ByVal b2D As Boolean, ByVal b4Fac As Boolean, ByVal bisCW As Boolean)
 
-        Dim oFlo As New FloXML73(), AngFanFunct As New AngFan(), ReportFile As Object, FS As Object, FileData As Object, CntrCntr As Long, sFileNm As String
+        Dim oFlo As New FloXML74(), AngFanFunct As New AngFan(), ReportFile As Object, FS As Object, FileData As Object, CntrCntr As Long, sFileNm As String
         Dim AngFanPoints, Points As Object, CntrGeom As Long, Swirly As Boolean = False
         Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double, lIHSq As Long, lOrigIHSQ As Long, ctrSrc As Long
         Dim dXCont As Double, dYCont As Double, dZCont As Double, dCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double

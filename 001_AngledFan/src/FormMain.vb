@@ -187,7 +187,7 @@ Public Class FormMain
 
         'DECLARATIONS
         Dim oXMLDoc As New MSXML2.DOMDocument60
-        Dim oFloXML As New FloXML73
+        Dim oFloXML As New FloXML74
         Dim dOD, dHD, dLng, dAng, dDpth, dEstOp As Double, iStrStps As Integer
         Dim dBldComp, dRad, dSwirlSpd, dSI As Double
         Dim dPI As Double, dMaxOpFlwRate As Double
@@ -349,7 +349,7 @@ Public Class FormMain
 
         'DECLARATIONS
         Dim oXMLDoc As New MSXML2.DOMDocument60
-        Dim oFloXML As New FloXML73
+        Dim oFloXML As New FloXML74
         Dim oAngFan As New AngFan
         Dim dPi As Double, dOD As Double, dHD As Double, lStrStps As Long, dDepth As Double, dAngDgr As Double
         Dim lIndx As Long
