@@ -21,9 +21,10 @@ Public Class FloXML74
                "<attributes/><geometry/></xml_assembly>"
     End Function
 
-    ''' <summary>Numbers in the invariant culture, booleans as true or false.</summary>
+    ''' <summary>Numbers in the invariant culture (doubles to the last digit), booleans as true or false.</summary>
     Private Shared Function Txt(ByVal oValue As Object) As String
         If TypeOf oValue Is Boolean Then Return If(oValue, "true", "false")
+        If TypeOf oValue Is Double Then Return CDbl(oValue).ToString("R", CultureInfo.InvariantCulture)
         Return Convert.ToString(oValue, CultureInfo.InvariantCulture)
     End Function
 
