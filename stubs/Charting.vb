@@ -1,7 +1,7 @@
 ' Stand-in for System.Windows.Forms.DataVisualization.Charting: no served package provides it and
 ' Mono's throws NotImplementedException. A plain chart control with only the members that the
 ' programs' designers and code use. It keeps what the code sets, and draws each series' points as
-' plain marks inside the axis minimum and maximum, no more.
+' plain marks inside or on the axis minimum and maximum, no more.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 
@@ -82,7 +82,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Dim oColor As Color = If(oSeries.Color.IsEmpty Or oSeries.Color.A = 0, oSeries.MarkerBorderColor, oSeries.Color)
                     Using oMark As New Pen(If(oColor.IsEmpty, Color.Black, oColor), Math.Max(1, oSeries.MarkerBorderWidth))
                         For Each oPoint As PointF In oSeries.Points
-                            If oPoint.X < .AxisX.Minimum Or oPoint.X > .AxisX.Maximum Or oPoint.Y < .AxisY.Minimum Or oPoint.Y > .AxisY.Maximum Then Continue For
+                            ' Points are kept as Single, so the limits are compared as Single too: a point on a limit is drawn.
+                            If oPoint.X < CSng(.AxisX.Minimum) Or oPoint.X > CSng(.AxisX.Maximum) Or oPoint.Y < CSng(.AxisY.Minimum) Or oPoint.Y > CSng(.AxisY.Maximum) Then Continue For
                             Dim fX As Single = oPlot.Left + CSng((oPoint.X - .AxisX.Minimum) / (.AxisX.Maximum - .AxisX.Minimum) * oPlot.Width)
                             Dim fY As Single = oPlot.Bottom - CSng((oPoint.Y - .AxisY.Minimum) / (.AxisY.Maximum - .AxisY.Minimum) * oPlot.Height)
                             e.Graphics.DrawRectangle(oMark, fX - 3, fY - 3, 6, 6)
