@@ -92,6 +92,7 @@ Public Class AngledFanTests
     <InlineData("", "0.08", "20", "Fan CSV path is incorrect.")>
     <InlineData("fan.csv", "0.03", "20", "Outer Diameter is less than Hub Diameter")>
     <InlineData("fan.csv", "0.08", "4", "A minimum of 5 steps is required")>
+    <InlineData("fan.csv", "", "20", "Outer Diameter, Hub Diameter, Angle, Depth and Steps must be numbers")>
     <InlineData("fan.csv", "0.08", "20", "")>
     Public Sub GenerateFloXML_ChecksItsInputsAndWritesNothingWhenCancelled(sFile As String, sOD As String, sSteps As String, sMessage As String)
         Using oForm As FormMain = Shown(Of FormMain)()

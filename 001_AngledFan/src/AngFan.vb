@@ -500,9 +500,12 @@ Public Class AngFan
                     oFlo.gCuboid(oXML, "Cowl_" & CntrCntr & "_" & CntrGeom & "x", dXCont * CntrGeom, dYCont, dZCont, dCuboidX, dCuboidY, dCuboidZ, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Non-Collapsed", "")
                     CntrGeom = 0
                 Case 2
+                    dStrtZ = AngFanPoints(CntrCntr, 2)
                     Do While AngFanPoints(CntrCntr, 3) = 2
                         CntrCntr = CntrCntr + 1
                         CntrGeom = CntrGeom + 1
+                        If CntrCntr > UBound(AngFanPoints) Then Exit Do
+                        If Not dStrtZ = AngFanPoints(CntrCntr, 2) Then Exit Do
                     Loop
                     CntrCntr = CntrCntr - 1
                     oFlo.gCuboid(oXML, "Hub_" & CntrCntr, dXCont * CntrGeom, dYCont, dZCont, dCuboidX, dCuboidY, dCuboidZ, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Hub", "")

@@ -102,6 +102,11 @@ Public Class FormMain
         Dim dOD, dHD, dAng, dDpth As Double
         Dim sFloXMLNm As String
 
+        If Not (IsNumeric(TBOD.Text) And IsNumeric(TBHD.Text) And IsNumeric(TBAng.Text) And IsNumeric(TBDepth.Text) And IsNumeric(TBSteps.Text)) Then
+            MsgBox("Outer Diameter, Hub Diameter, Angle, Depth and Steps must be numbers")
+            Exit Sub
+        End If
+
         'read in input values
         dOD = CDbl(TBOD.Text)
         dHD = CDbl(TBHD.Text)
@@ -137,9 +142,10 @@ Public Class FormMain
 
         Dim oFanCurve As Object
         oFanCurve = CSVToArray(sFanCurvePath)
-        ' On failure CSVToArray returns a String, not an array. A file with fewer than two lines
-        ' therefore exits here with no message.
+        ' On failure CSVToArray returns a String, not an array: the reason for a file with fewer
+        ' than two lines, or "" after it has shown the error itself.
         If IsArray(oFanCurve) = False Then
+            If Len(oFanCurve) > 0 Then MsgBox(oFanCurve)
             Exit Sub
         End If
 
@@ -243,7 +249,7 @@ Public Class FormMain
             dVelAngY = Math.Sin(dLng)
 
             'check if change in swirl direction is selected
-            If InStr(CBDir.Text, "counter", CompareMethod.Binary) Then
+            If InStr(CBDir.Text, "counter", CompareMethod.Text) Then
                 dSSE = -1 * CDbl(TBSwirl.Text)
             Else
                 dSSE = CDbl(TBSwirl.Text)
