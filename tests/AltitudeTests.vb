@@ -18,7 +18,7 @@ Public Class AltitudeTests
 
     <Theory>
     <InlineData(5000, -17.41, 54188.0)>
-    <InlineData(20000, -56.46, 5493.0)>
+    <InlineData(20000, -56.46, 5530.0)>
     <InlineData(30000, -41.51, 1158.0)>
     Public Sub Calculate_UsesTheStandardAtmosphereBandOfTheAltitude(dAlt As Double, dTemp As Double, dPress As Double)
         Using oForm As Form1 = Shown(Of Form1)()
@@ -35,6 +35,7 @@ Public Class AltitudeTests
     <Theory>
     <InlineData("-1", "30", "Altitude must be greater than or equal to 0m")>
     <InlineData("1000", "-274", "Temperature must be greater than or equal to -273.15 degC")>
+    <InlineData("", "30", "Altitude and temperature must be numbers")>
     Public Sub Calculate_RejectsImpossibleInputs(sAlt As String, sTemp As String, sMessage As String)
         Using oForm As Form1 = Shown(Of Form1)()
             oForm.TBAlt.Text = sAlt
@@ -110,6 +111,10 @@ Public Class AltitudeTests
             oForm.TBHAPlot.Text = "0.6"
             Dim sOut As String = TempFile("out.csv")
             oForm.SaveCSV.FileName = sOut
+            Assert.Empty(Messages(Sub() oForm.btnExport.PerformClick(), True))
+            Assert.Equal({"0.000000,100.000000", "0.020000,50.000000"}, IO.File.ReadAllLines(sOut))
+            ' Cancelling the next export leaves the file as it was.
+            oForm.TBHAPlot.Text = "0.3"
             Assert.Empty(Messages(Sub() oForm.btnExport.PerformClick()))
             Assert.Equal({"0.000000,100.000000", "0.020000,50.000000"}, IO.File.ReadAllLines(sOut))
         End Using

@@ -2,12 +2,14 @@ Imports System.Reflection
 
 ''' <summary>
 ''' While it lives, closes every modal window that a job opens (message boxes and file dialogs), as
-''' a user pressing Cancel would, and keeps the message boxes' texts.
+''' a user pressing Cancel would, or OK in a file dialog when bAccept is set, and keeps the message
+''' boxes' texts.
 ''' </summary>
 Friend Class Dialogs
     Implements IDisposable
 
     Public ReadOnly Messages As New List(Of String)
+    Public bAccept As Boolean
     Private ReadOnly oTimer As New Timer With {.Interval = 50}
 
     Public Sub New()
@@ -20,7 +22,7 @@ Friend Class Dialogs
             If Not oForm.Modal Then Continue For
             Dim oText As FieldInfo = oForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If oText IsNot Nothing Then Messages.Add(CStr(oText.GetValue(oForm)))
-            oForm.Close()
+            If bAccept And oText Is Nothing Then oForm.AcceptButton.PerformClick() Else oForm.Close()
         Next
     End Sub
 
@@ -43,8 +45,8 @@ Friend Module Drive
     End Function
 
     ''' <summary>Runs a job with the dialogs closer on and returns the messages it showed.</summary>
-    Public Function Messages(oJob As Action) As List(Of String)
-        Using oDialogs As New Dialogs
+    Public Function Messages(oJob As Action, Optional bAccept As Boolean = False) As List(Of String)
+        Using oDialogs As New Dialogs With {.bAccept = bAccept}
             oJob()
             Return oDialogs.Messages
         End Using

@@ -286,6 +286,11 @@ Public Class Form1
         Dim iSigDig As Integer
 
         ' Lets setup the inputs first:
+        If Not (IsNumeric(TBAlt.Text) And IsNumeric(TBTIn.Text)) Then
+            MsgBox("Altitude and temperature must be numbers")
+            TBAlt.Select()
+            Exit Sub
+        End If
         dAltitudeInput = CDbl(TBAlt.Text)
         dAirTempInput = CDbl(TBTIn.Text)
 
@@ -356,15 +361,15 @@ Public Class Form1
         ' earlier, so exactly one branch always runs.
         If dAltitudeInput > 11000 And dAltitudeInput <= 25000 Then
             ' Lower stratosphere: temperature is held constant, and pressure decays exponentially
-            ' with altitude from a 22500 Pa base.
+            ' with altitude from a 22650 Pa base.
             dTAD = -56.46
             dConstTAD = Math.Round((1 / (273.15 + dTAD)), iSigDig)
             TADVAR = (1.73 - (0.000157 * dAltitudeInput))
             PRESSVAR = Math.Exp(TADVAR)
-            PRESSDIFF = (22500 * PRESSVAR)
+            PRESSDIFF = (22650 * PRESSVAR)
             PRESSDIFFTAD = (287 * (273.15 + dTAD))
             dDensFuncTAD = Math.Round((PRESSDIFF / PRESSDIFFTAD), iSigDig)
-            dPressTAD = Math.Round((22500 * PRESSVAR), iSigDig)
+            dPressTAD = Math.Round((22650 * PRESSVAR), iSigDig)
         End If
 
         If dAltitudeInput > 25000 Then
@@ -415,6 +420,7 @@ Public Class Form1
         Dim iLoop As Integer ' loop through the data for the csv export
         ' This is for the pbrs compat.
         Dim sTitle As String
+        Dim oFile As Object = Nothing
 
         Dim fso As Object : fso = CreateObject("Scripting.FileSystemObject")
         Try
@@ -428,11 +434,11 @@ Public Class Form1
                     ' averse software sense to use as is....
                     ' so the code will prompt where the user and data, ... afterall lets not recreate the wheel.
 
-                    SaveCSV.ShowDialog()
+                    If SaveCSV.ShowDialog() <> DialogResult.OK Then Exit Sub
                     If SaveCSV.FileName.ToString().Length > 0 Then
                         sTitle = SaveCSV.FileName
                         ' Opened with overwrite, so an existing file at this path is replaced.
-                        Dim oFile = fso.createtextfile(sTitle, True)
+                        oFile = fso.createtextfile(sTitle, True)
                         Dim oStream As StreamWriter
 
                         ' Now for the new data process: (perfecto w PBRS app)
@@ -468,6 +474,7 @@ Public Class Form1
                 btnCSV.Select()
             End If
         Catch exception As Exception
+            If oFile IsNot Nothing Then oFile.close()
             MsgBox(exception.Message)
         End Try
     End Sub
