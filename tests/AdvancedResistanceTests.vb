@@ -67,7 +67,12 @@ Public Class AdvancedResistanceTests
             oForm.TBZ.Text = sZ
             Dim sOut As String = TempFile("res.v2.xml")
             oForm.SaveFloXML.FileName = sOut
+            Assert.Empty(Messages(Sub() oForm.btnXML.PerformClick(), True))
+            ' Cancelling the next export leaves the file as it was.
+            Dim sWritten As String = IO.File.ReadAllText(sOut)
+            oForm.TBX.Text = "0.3"
             Assert.Empty(Messages(Sub() oForm.btnXML.PerformClick()))
+            Assert.Equal(sWritten, IO.File.ReadAllText(sOut))
             Dim oDoc As Xml.XmlDocument = LoadXml(sOut)
             Assert.EndsWith("_res", oDoc.SelectSingleNode("/*/name").InnerText)
             Dim oAtt As Xml.XmlNode = oDoc.SelectSingleNode("//resistances/resistance_att[name='AdvRes']")

@@ -11,7 +11,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Least-squares fit of P = A*v^2 + B*v with no constant term, v in column 0 and P in column 1.
-    ''' Returns (2*B/mu, 2*A/rho), linear term first, each divided by Z-length when that is nonzero.
+    ''' Returns (2*B/mu, 2*A/rho), linear term first, each divided by Z-length when that is positive.
     ''' </summary>
     Private Function GetABCoeff(ByVal oInput As Object)
         'Inputs: array(n by 2)
@@ -61,7 +61,7 @@ Public Class Form1
         Dim a_resil As Double = 2 * Dpdz / dRho 'for flotherm
         Dim b_resil As Double = 2 * Dpdr / dMu 'for flotherm
 
-        If dZL <> 0 Then
+        If dZL > 0 Then
             a_resil = a_resil / dZL
             b_resil = b_resil / dZL
         End If
@@ -112,7 +112,7 @@ Public Class Form1
             dPress = 0.5 * dP * dRho * vIn(x, iX) ^ 2
 
             ' Undoes the division by Z-length in GetABCoeff so the curve stays in Pa.
-            If dZL <> 0 Then
+            If dZL > 0 Then
                 dPress = dPress * dZL
             End If
 
@@ -341,7 +341,7 @@ Public Class Form1
             ' Z-Length may be zero, which exports a planar resistance.
             If CDbl(TBX.Text) > 0 And CDbl(TBY.Text) > 0 Then
 
-                SaveFloXML.ShowDialog()
+                If SaveFloXML.ShowDialog() <> DialogResult.OK Then Exit Sub
                 If SaveFloXML.FileName.ToString.Length > 0 Then
                     Dim oFile As Object
                     Dim sXMLPath As String
