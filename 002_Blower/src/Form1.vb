@@ -267,7 +267,7 @@ Public Class Form1
                     Case Is = "inch"
                         UnitLengthMltPlr = 0.000039370078740157485
                     Case Is = "mil"
-                        UnitLengthMltPlr = 0.3937007874015748
+                        UnitLengthMltPlr = 0.03937007874015748
                     Case Is = "ft"
                         UnitLengthMltPlr = 0.000003280839895013124
                 End Select

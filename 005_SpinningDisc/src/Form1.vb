@@ -262,7 +262,7 @@ Public Class Form1
                     Case "inch"
                         UnitLengthMltPlr = 3.9370078740157485E-05
                     Case "mil"
-                        UnitLengthMltPlr = 0.3937007874015748
+                        UnitLengthMltPlr = 0.03937007874015748
                     Case "ft"
                         UnitLengthMltPlr = 3.280839895013124E-06
                 End Select
