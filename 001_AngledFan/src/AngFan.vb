@@ -439,9 +439,9 @@ Public Class AngFan
                                   ByVal dAng As Double, ByVal nStps As Long, ByVal bSwirl As Boolean, ByVal dEstVolRate As Double, _
                                   ByVal vFC As Object, ByVal dSwirlVel As Double, ByVal b2D As Boolean, ByVal b4Fac As Boolean, ByVal bisCW As Boolean)
 
-        Dim oFlo As New FloXML74(), AngFanFunct As New AngFan(), ReportFile As Object, FS As Object, FileData As Object, CntrCntr As Long, sFileNm As String
+        Dim oFlo As New FloXML74(), ReportFile As Object, FS As Object, FileData As Object, CntrCntr As Long, sFileNm As String
         Dim AngFanPoints, Points As Object, CntrGeom As Long, Swirly As Boolean = False
-        Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double, lIHSq As Long, lOrigIHSQ As Long, ctrSrc As Long
+        Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double, lIHSq As Long, lSrcNum As Long, ctrSrc As Long
         Dim dXCont As Double, dYCont As Double, dZCont As Double, dCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
         Dim dStrtZ As Double, dOgZ As Double, dXVel As Double, dYVel As Double, dZVel As Double, SwirlVel As Object
         Dim dSwirlx As Double, dSwirly As Double, dSwirlz As Double
@@ -526,7 +526,7 @@ Public Class AngFan
                 ReportFile = FS.CreateTextFile(sFileNm, True)
                 ReportFile.writeline("X-loc,Y-loc,Z-loc,X-vel,Y-vel,Z-vel")
             End If
-            lOrigIHSQ = 1
+            lSrcNum = 1
             For CntrCntr = 0 To UBound(AngFanPoints)
                 If AngFanPoints(CntrCntr, 3) = 3 Then
                     dCuboidX = AngFanPoints(CntrCntr, 0)
@@ -535,8 +535,8 @@ Public Class AngFan
                     dCuboidX = dCuboidX - 0.5 * dXCont
                     dCuboidY = dCuboidY - 0.5 * dYCont
                     dCuboidZ = dCuboidZ - 0.5 * dZCont
-                    oFlo.gSource(oXML, "Src_" & lOrigIHSQ, dXCont, dYCont, dZCont, dCuboidX, dCuboidY, dCuboidZ, 0, _
-                                  "Src_" & lOrigIHSQ, "", "", "", False, "SwirlSources")
+                    oFlo.gSource(oXML, "Src_" & lSrcNum, dXCont, dYCont, dZCont, dCuboidX, dCuboidY, dCuboidZ, 0, _
+                                  "Src_" & lSrcNum, "", "", "", False, "SwirlSources")
                     dSwirlx = AngFanPoints(CntrCntr, 0)
                     ' Rotates the cell centre (not the shifted corner) by the fan angle.
                     ' vDetailedFanPoints uses the same rotation to classify cells, so
@@ -544,17 +544,17 @@ Public Class AngFan
                     ' axis at dOd / 2.
                     dSwirly = AngFanPoints(CntrCntr, 1) * dCos - AngFanPoints(CntrCntr, 2) * dSin
                     dSwirlz = AngFanPoints(CntrCntr, 1) * dSin + AngFanPoints(CntrCntr, 2) * dCos
-                    SwirlVel = AngFanFunct.SwirlComponents(dSwirlx, dSwirly, dOd, dHD, dAng, ctrSrc, dEstVolRate, vFC, dSwirlVel, bisCW)
+                    SwirlVel = SwirlComponents(dSwirlx, dSwirly, dOd, dHD, dAng, ctrSrc, dEstVolRate, vFC, dSwirlVel, bisCW)
                     ' aXYZVelQSource writes nothing when a source attribute of this name already
                     ' exists in the document, so earlier values are kept, not replaced.
-                    Call AngFanFunct.aXYZVelQSource(oXML, "Src_" & lOrigIHSQ, SwirlVel(0), SwirlVel(1), SwirlVel(2))
+                    Call aXYZVelQSource(oXML, "Src_" & lSrcNum, SwirlVel(0), SwirlVel(1), SwirlVel(2))
                     If Swirly = True Then
                         ReportFile.writeline((dCuboidX + 0.5 * dXCont) & "," & (dCuboidY + 0.5 * dYCont) & "," & (dCuboidZ + 0.5 * dZCont) & "," & SwirlVel(0) & "," & SwirlVel(1) & "," & SwirlVel(2))
                     End If
                 End If
                 ' This is incremented for every entry, not just sources. Source names therefore
                 ' follow the entry index plus one and skip numbers wherever other cells sit.
-                lOrigIHSQ = lOrigIHSQ + 1
+                lSrcNum = lSrcNum + 1
             Next
         End If
 

@@ -194,10 +194,10 @@ Public Class FormMain
         'DECLARATIONS
         Dim oXMLDoc As New MSXML2.DOMDocument60
         Dim oFloXML As New FloXML74
-        Dim dOD, dHD, dLng, dAng, dDpth, dEstOp As Double, iStrStps As Integer
-        Dim dBldComp, dRad, dSwirlSpd, dSI As Double
-        Dim dPI As Double, dMaxOpFlwRate As Double
-        Dim dRangY As Double
+        Dim dOD, dHD, dAngRad, dAng, dDpth, dEstOp As Double, iStrStps As Integer
+        Dim dBldComp, dODSin, dODCos, dSI As Double
+        Dim dPI As Double, dMaxPressure As Double
+        Dim dMaxFlow As Double
         Dim iIndx As Integer
 
         dPI = 3.14159265358979
@@ -211,14 +211,14 @@ Public Class FormMain
         iStrStps = CInt(TBSteps.Text)
 
         'computed variables
-        dLng = dAng * 0.0174532925199
-        dMaxOpFlwRate = 0
-        dRangY = 0
+        dAngRad = dAng * 0.0174532925199
+        dMaxPressure = 0
+        dMaxFlow = 0
         ' With no dimension argument, LBound and UBound walk the rows. The maxima start at 0, so a
         ' column with no positive value stays 0.
         For iIndx = LBound(oFanCurve) To UBound(oFanCurve)
-            If oFanCurve(iIndx, 0) > dRangY Then dRangY = oFanCurve(iIndx, 0)
-            If oFanCurve(iIndx, 1) > dMaxOpFlwRate Then dMaxOpFlwRate = oFanCurve(iIndx, 1)
+            If oFanCurve(iIndx, 0) > dMaxFlow Then dMaxFlow = oFanCurve(iIndx, 0)
+            If oFanCurve(iIndx, 1) > dMaxPressure Then dMaxPressure = oFanCurve(iIndx, 1)
         Next iIndx
 
         'load FloXML template string
@@ -228,31 +228,31 @@ Public Class FormMain
         dBldComp = 0
         ' These are the tilted diameter projected onto two axes, e.g. OD 0.08 at 45° gives 0.0566
         ' for both.
-        dRad = dOD * Math.Sin(dLng)
-        dSwirlSpd = dOD * Math.Cos(dLng)
+        dODSin = dOD * Math.Sin(dAngRad)
+        dODCos = dOD * Math.Cos(dAngRad)
         dSI = 0
 
         'swirl source variables
         Dim dDiscArea, dSwirlVel As Double, dVelSrcX As Double, dVelSrcY As Double, dVelSrcZ As Double
         Dim dVelAngX As Double, dVelAngY As Double, lArcCnt As Long, dAngX As Double, dAngY As Double
         Dim dSrcX As Double, dSrcY As Double, dSrcZ As Double, dX As Double, dY As Double, dDistFM As Double
-        Dim iCnt As Integer, jCnt As Integer, dVelSrcX2 As Double, dVelSrcY2 As Double, dVecMag As Double, dVecAng As Double
+        Dim iCnt As Integer, jCnt As Integer, dVelSrcX2 As Double, dSrcVecY As Double, dSrcVecZ As Double, dVecAng As Double
         Dim dVelAxial As Double, dSrcVecX As Double
         Dim sSrcNm As String
-        Dim dPlX As Double, dPlY As Double, dPlZ As Double, dSSE As Double
+        Dim dPlX As Double, dPlY As Double, dPlZ As Double, dSignedSwirl As Double
         If CBSwirl.Checked = True Then
             ' Annulus area, e.g. OD 0.08 and HD 0.04 give 0.785398 * 0.0048 = 0.00377.
             dDiscArea = dPI / 4 * (dOD ^ 2 - dHD ^ 2)
-            dSwirlVel = dEstOp * dRangY / dDiscArea
+            dSwirlVel = dEstOp * dMaxFlow / dDiscArea
 
-            dVelAngX = Math.Cos(dLng)
-            dVelAngY = Math.Sin(dLng)
+            dVelAngX = Math.Cos(dAngRad)
+            dVelAngY = Math.Sin(dAngRad)
 
             'check if change in swirl direction is selected
             If InStr(CBDir.Text, "counter", CompareMethod.Text) Then
-                dSSE = -1 * CDbl(TBSwirl.Text)
+                dSignedSwirl = -1 * CDbl(TBSwirl.Text)
             Else
-                dSSE = CDbl(TBSwirl.Text)
+                dSignedSwirl = CDbl(TBSwirl.Text)
             End If
 
             ' This counts cells with the same annulus test as the build loop, so the per-cell
@@ -272,17 +272,17 @@ Public Class FormMain
                 Next jCnt
             Next iCnt
 
-            dVelSrcX = 1.16 * dSwirlVel * dDiscArea * 0.5 * dHD * Math.Abs(dSSE)
+            dVelSrcX = 1.16 * dSwirlVel * dDiscArea * 0.5 * dHD * Math.Abs(dSignedSwirl)
             dVelSrcX2 = dVelSrcX / lArcCnt
         End If
 
         'discretize fan component
-        dPlX = (dSwirlSpd - dBldComp) / iStrStps
-        dPlY = Math.Abs(dSI - dRad) / iStrStps
+        dPlX = (dODCos - dBldComp) / iStrStps
+        dPlY = Math.Abs(dSI - dODSin) / iStrStps
         dPlZ = dOD / iStrStps
 
         'define geometry parent gasembly
-        oFloXML.gFan(oXMLDoc, sXMLNm, dRangY, False, False, dMaxOpFlwRate, "3d_4_facets", dOD, dOD, dDpth, 0, oFanCurve, 0, False, True, 0, False, dBldComp, dRad + dPlY, 0, "x_axis", 90 - dAng, New Integer() {0, 0, 1, 0, -1, 0, 1, 0, 0}, "")
+        oFloXML.gFan(oXMLDoc, sXMLNm, dMaxFlow, False, False, dMaxPressure, "3d_4_facets", dOD, dOD, dDpth, 0, oFanCurve, 0, False, True, 0, False, dBldComp, dODSin + dPlY, 0, "x_axis", 90 - dAng, New Integer() {0, 0, 1, 0, -1, 0, 1, 0, 0}, "")
 
         'size of each source and solid
         If dAng > 85 Then
@@ -312,32 +312,32 @@ Public Class FormMain
                         dAngY = (jCnt - 0.5) * dPlY - 0.5 * dOD
                         dVecAng = Math.Atan2(dAngX, dAngY)
                         ' The tangential direction comes from the cell position, and the sign of
-                        ' dSSE reverses the rotation.
-                        dVelSrcY = -1 * Math.Sign(dSSE) * dVelSrcX2 * Math.Sin(dVecAng)
-                        dVelSrcZ = Math.Sign(dSSE) * dVelSrcX2 * Math.Cos(dVecAng)
+                        ' dSignedSwirl reverses the rotation.
+                        dVelSrcY = -1 * Math.Sign(dSignedSwirl) * dVelSrcX2 * Math.Sin(dVecAng)
+                        dVelSrcZ = Math.Sign(dSignedSwirl) * dVelSrcX2 * Math.Cos(dVecAng)
                         dSrcVecX = -1 * dVelSrcZ * dVelAngX + dVelAxial * dVelAngY
-                        dVelSrcY2 = dVelSrcZ * dVelAngY + dVelAxial * dVelAngX
-                        dVecMag = -1 * dVelSrcY
+                        dSrcVecY = dVelSrcZ * dVelAngY + dVelAxial * dVelAngX
+                        dSrcVecZ = -1 * dVelSrcY
 
                         ' The three component sources of a cell share one position and size and
                         ' differ only by the _x, _y or _z suffix.
                         sSrcNm = CStr(iCnt) & "_j" & CStr(jCnt) & "_x"
                         oFloXML.aSource(oXMLDoc, "Src_" & sSrcNm, "x_velocity", dSrcVecX, 0, 0, False, "", "")
-                        oFloXML.gSource(oXMLDoc, sSrcNm, dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dRad - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, 0, "Src_" & sSrcNm, "", "", "", False, "")
+                        oFloXML.gSource(oXMLDoc, sSrcNm, dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dODSin - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, 0, "Src_" & sSrcNm, "", "", "", False, "")
 
                         sSrcNm = CStr(iCnt) & "_j" & CStr(jCnt) & "_y"
-                        oFloXML.aSource(oXMLDoc, "Src_" & sSrcNm, "y_velocity", dVelSrcY2, 0, 0, False, "", "")
-                        oFloXML.gSource(oXMLDoc, sSrcNm, dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dRad - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, 0, "Src_" & sSrcNm, "", "", "", False, "")
+                        oFloXML.aSource(oXMLDoc, "Src_" & sSrcNm, "y_velocity", dSrcVecY, 0, 0, False, "", "")
+                        oFloXML.gSource(oXMLDoc, sSrcNm, dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dODSin - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, 0, "Src_" & sSrcNm, "", "", "", False, "")
 
                         sSrcNm = CStr(iCnt) & "_j" & CStr(jCnt) & "_z"
-                        oFloXML.aSource(oXMLDoc, "Src_" & sSrcNm, "z_velocity", dVecMag, 0, 0, False, "", "")
-                        oFloXML.gSource(oXMLDoc, sSrcNm, dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dRad - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, 0, "Src_" & sSrcNm, "", "", "", False, "")
+                        oFloXML.aSource(oXMLDoc, "Src_" & sSrcNm, "z_velocity", dSrcVecZ, 0, 0, False, "", "")
+                        oFloXML.gSource(oXMLDoc, sSrcNm, dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dODSin - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, 0, "Src_" & sSrcNm, "", "", "", False, "")
 
                     End If
                 Else
                     'generate solids
                     If iCnt <= iStrStps And jCnt <= iStrStps Then
-                        oFloXML.gCuboid(oXMLDoc, "Fan-Solid-" & CStr(iCnt) & "-" & CStr(jCnt), dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dRad - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "", "")
+                        oFloXML.gCuboid(oXMLDoc, "Fan-Solid-" & CStr(iCnt) & "-" & CStr(jCnt), dSrcX, dSrcY, dSrcZ, dBldComp + (iCnt - 1) * dPlX, dODSin - (iCnt - 1) * dPlY, (jCnt - 1) * dPlZ, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "", "")
                     End If
                 End If
             Next jCnt
@@ -359,15 +359,14 @@ Public Class FormMain
         Dim oAngFan As New AngFan
         Dim dPi As Double, dOD As Double, dHD As Double, lStrStps As Long, dDepth As Double, dAngDgr As Double
         Dim lIndx As Long
-        Dim dRembx As Double, dRemby As Double, dRachum As Double, dPlxr As Double
-        Dim dPlx1 As Double, dPlz1 As Double
-        Dim dFMeda As Double
-        Dim lAngX() As Integer
-        Dim bSwril As Boolean, bDets As Boolean, b4Facet As Boolean
-        Dim bCCW As Boolean
+        Dim dSinAng As Double, dCosAng As Double
+        Dim dMaxFlow As Double
+        Dim lRGB() As Integer
+        Dim bSwirl As Boolean, b4Fac As Boolean, b2D As Boolean
+        Dim bCW As Boolean
 
         'DEFINED PARAMETERS
-        lAngX = {128, 128, 128}
+        lRGB = {128, 128, 128}
         dOD = CDbl(TBOD.Text)
         dHD = CDbl(TBHD.Text)
 
@@ -376,51 +375,48 @@ Public Class FormMain
         dAngDgr = CDbl(TBAng.Text)
 
         If CBSwirl.Checked = True Then
-            bSwril = True
+            bSwirl = True
         Else
-            bSwril = False
+            bSwirl = False
         End If
 
 
         'CHECK TEXT BOX FOR ROTATIONG DIRECTION
-        bCCW = True
-        ' bCCW is True for every text except exactly "Counter Clockwise".
-        If CBDir.Text = "Counter Clockwise" Then bCCW = False
+        bCW = True
+        ' bCW is True for every text except exactly "Counter Clockwise".
+        If CBDir.Text = "Counter Clockwise" Then bCW = False
 
 
         'SELECT MODELING LEVEL
         Select Case CBModLvl.Text
             Case "2D - 4 Facet"
-                b4Facet = True
-                bDets = True
+                b2D = True
+                b4Fac = True
             Case "2D - Detailed"
-                b4Facet = True
-                bDets = False
+                b2D = True
+                b4Fac = False
             Case "3D - 4 Facet"
-                b4Facet = False
-                bDets = True
+                b2D = False
+                b4Fac = True
             Case Else
-                b4Facet = False
-                bDets = False
+                b2D = False
+                b4Fac = False
         End Select
 
 
         'COMPUTED FAN GEOMETRY PARAMETERS
         dPi = 3.14159265358979
-        dRembx = Math.Sin(dAngDgr * dPi / 180)
-        dRemby = Math.Cos(dAngDgr * dPi / 180)
-        dPlx1 = dOD * dRembx / lStrStps
-        dPlz1 = dOD * dRemby / lStrStps
-        dPlxr = dOD / lStrStps
+        dSinAng = Math.Sin(dAngDgr * dPi / 180)
+        dCosAng = Math.Cos(dAngDgr * dPi / 180)
 
 
         ' get max pressure and max volume flow rate end point values in fan operating curves
-        Dim dMaxOpFlwRate As Double
-        dMaxOpFlwRate = 0
-        dFMeda = 0
+        Dim dMaxPressure As Double
+        dMaxPressure = 0
+        dMaxFlow = 0
         For lIndx = LBound(oFanCurve) To UBound(oFanCurve)
-            If oFanCurve(lIndx, 0) > dFMeda Then dFMeda = oFanCurve(lIndx, 0)
-            If oFanCurve(lIndx, 1) > dMaxOpFlwRate Then dMaxOpFlwRate = oFanCurve(lIndx, 1)
+            If oFanCurve(lIndx, 0) > dMaxFlow Then dMaxFlow = oFanCurve(lIndx, 0)
+            If oFanCurve(lIndx, 1) > dMaxPressure Then dMaxPressure = oFanCurve(lIndx, 1)
         Next lIndx
 
         ' create the source tuples for each step-plateau area
@@ -428,32 +424,30 @@ Public Class FormMain
         dSwirlSpd = CDbl(TBSwirl.Text)
         ' TBEstOp is a percentage of the largest first-column value, e.g. 60 with a maximum of
         ' 0.02 gives 0.012.
-        dEstFlwRate = CDbl(TBEstOp.Text) / 100 * dFMeda
+        dEstFlwRate = CDbl(TBEstOp.Text) / 100 * dMaxFlow
 
         ' create relevant points geometry
-        Dim dCowlHT As Double
-        Dim dDxZOT As Double
-        Dim dLndxSts As Double, dLngdSsts As Double
+        Dim dMargin As Double
+        Dim dRegionZ As Double
+        Dim dRegionX As Double, dRegionY As Double
         Dim dPx As Double, dPy As Double, dPz As Double
 
         ' The region is 20% larger than the tilted fan's extent and is shifted back by half that
-        ' margin. With OD 0.08, depth 0.038 and 45°, dPx is 0.096, dPy is 0.1001 and dLndxSts is
+        ' margin. With OD 0.08, depth 0.038 and 45°, dPx is 0.096, dPy is 0.1001 and dRegionX is
         ' -0.008.
-        dCowlHT = 0.2
-        dPx = (1 + dCowlHT) * dOD
-        dPy = (1 + dCowlHT) * (dOD * dRemby + dDepth * dRembx)
-        dPz = (1 + dCowlHT) * (dOD * dRembx + dDepth * dRemby)
+        dMargin = 0.2
+        dPx = (1 + dMargin) * dOD
+        dPy = (1 + dMargin) * (dOD * dCosAng + dDepth * dSinAng)
+        dPz = (1 + dMargin) * (dOD * dSinAng + dDepth * dCosAng)
 
-        dLndxSts = -dCowlHT * 0.5 * dOD
-        dLngdSsts = -dCowlHT * 0.5 * (dOD * dRemby + dDepth * dRembx)
-        dDxZOT = -dOD * dRembx - dCowlHT * 0.5 * (dOD * dRembx + dDepth * dRemby)
-
-        dRachum = 0
+        dRegionX = -dMargin * 0.5 * dOD
+        dRegionY = -dMargin * 0.5 * (dOD * dCosAng + dDepth * dSinAng)
+        dRegionZ = -dOD * dSinAng - dMargin * 0.5 * (dOD * dSinAng + dDepth * dCosAng)
 
         '----BEGIN FLOXML CREATION----
         oXMLDoc.loadXML(oFloXML.FTBase_Assembly(sXMLPath, sXMLNm))
 
-        oFloXML.gFan(oXMLDoc, "Angled Fan", dFMeda, False, False, dMaxOpFlwRate, "3d_4_facets", dOD, dOD, 0, 0,
+        oFloXML.gFan(oXMLDoc, "Angled Fan", dMaxFlow, False, False, dMaxPressure, "3d_4_facets", dOD, dOD, 0, 0,
                       oFanCurve, 0, False, True, 0, False, 0, 0, 0, "x_axis", -dAngDgr, "", "")
 
         oFloXML.gAssembly(oXMLDoc, "Cowling", 0, 0, 0, "", "Angled Fan Material", False, False, "", "", "", "")
@@ -462,23 +456,23 @@ Public Class FormMain
         oFloXML.gAssembly(oXMLDoc, "Collapsed", 0, 0, 0, "Cowling", "Angled Fan Material", False, False, "", "", "", "")
 
         oFloXML.aMaterial(oXMLDoc, "Angled Fan Material", 30, 0, 0, False, 0, 0, 3000, 200, "Angled Fan Surface")
-        oFloXML.aSurface(oXMLDoc, "Angled Fan Surface", 0.8, 0, -1000, lAngX)
+        oFloXML.aSurface(oXMLDoc, "Angled Fan Surface", 0.8, 0, -1000, lRGB)
 
         ' The three grid names refer to the constraint that aGridConstraint creates on the next
         ' call under the same name.
-        oFloXML.gRegion(oXMLDoc, "Angled Fan Region", dPx, dPy, dPz, dLndxSts, dLngdSsts, dDxZOT,
+        oFloXML.gRegion(oXMLDoc, "Angled Fan Region", dPx, dPy, dPz, dRegionX, dRegionY, dRegionZ,
                         True, True, False, "Angled Fan Grid", "Angled Fan Grid", "Angled Fan Grid", "")
 
         oFloXML.aGridConstraint(oXMLDoc, "Angled Fan Grid", 1, 0, 0.00001, 0, 0)
 
         ' The 4-facet cowl is added only for the 3D levels, while the next call runs for every
         ' level.
-        If b4Facet = False Then
+        If b2D = False Then
           oAngFan.Fan_4FacetCowl(oXMLDoc, dOD, dHD, dDepth, dAngDgr, lStrStps)
 
         End If
-          oAngFan.Fan_DetailedCowlHubSource(oXMLDoc, dOD, dHD, dDepth, dAngDgr, lStrStps, bSwril, dEstFlwRate,
-                                              oFanCurve, dSwirlSpd, b4Facet, bDets, bCCW)
+          oAngFan.Fan_DetailedCowlHubSource(oXMLDoc, dOD, dHD, dDepth, dAngDgr, lStrStps, bSwirl, dEstFlwRate,
+                                              oFanCurve, dSwirlSpd, b2D, b4Fac, bCW)
 
         oXMLDoc.save(sXMLPath)
     End Sub
