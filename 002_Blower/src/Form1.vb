@@ -22,8 +22,7 @@ Public Class Form1
     Private Sub CreateBlower(sXMLNm As String, sXMLPath As String, oFan As Object)
         ' Create the XML document
         Dim oXML As New DOMDocument60
-        Dim o75 As New FloXML74
-        Dim oFSO As Object = CreateObject("Scripting.FileSystemObject")
+        Dim oFloXML As New FloXML74
 
         Dim bUO_In As Boolean
 
@@ -34,7 +33,7 @@ Public Class Form1
         Dim bVltNrml As Boolean, oEnc As Object, oExtFlow As Object, dZSz As Double, bLvr As Boolean, bEnc As Boolean
         Dim sExcl As String, bShr As Boolean
 
-        Dim dFlow As Double, dTemp As Double, dMaxVel As Double
+        Dim dFlow As Double, dMaxFlow As Double, dMaxPressure As Double
         Dim lRow As Long
         Dim iSrfcsPerQuad As Integer = 3
 
@@ -91,14 +90,14 @@ Public Class Form1
 
 
         ' ****************** GET COLUMN MAX IN FAN ARRAY ******************
-        dTemp = 0
-        dMaxVel = 0
+        dMaxFlow = 0
+        dMaxPressure = 0
         For lRow = LBound(oFan) To UBound(oFan)
             ' Column 0 is flow curve
-            If oFan(lRow, LBound(oFan)) > dTemp Then dTemp = oFan(lRow, LBound(oFan))
+            If oFan(lRow, LBound(oFan)) > dMaxFlow Then dMaxFlow = oFan(lRow, LBound(oFan))
 
             ' Column 1 is pressure curve
-            If oFan(lRow, LBound(oFan) + 1) > dMaxVel Then dMaxVel = oFan(lRow, LBound(oFan) + 1)
+            If oFan(lRow, LBound(oFan) + 1) > dMaxPressure Then dMaxPressure = oFan(lRow, LBound(oFan) + 1)
         Next
 
         ' This is the inlet square's corner, the casing centre minus half the inlet plus the
@@ -109,50 +108,50 @@ Public Class Form1
         ' inlet adds a second one at 1/3.
         dZSz = dCasingHt / 3
 
-        oXML.loadXML(o75.FTBase_Assembly(sXMLPath, sXMLNm))
+        oXML.loadXML(oFloXML.FTBase_Assembly(sXMLPath, sXMLNm))
 
-        o75.gRecirc(oXML, "Blower", dPwr, dMaxVel, dTemp, oFan, 0, 0, 0, "")
+        oFloXML.gRecirc(oXML, "Blower", dPwr, dMaxPressure, dMaxFlow, oFan, 0, 0, 0, "")
         ' Uniform leaves sExcl as "None" and gives a normal profile. The shear model matters only
         ' for Low or High.
         If sExcl = "None" Then
             ' The outlet is on the x = dCasingLng face and centred in z. A 40 mm casing with a
             ' 33.5 mm outlet puts it at 3.25 mm.
-            o75.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "normal", "x", "high", "constant")
+            oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "normal", "x", "high", "constant")
         Else
             If bShr = True Then
-                o75.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "constant")
+                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "constant")
             Else
-                o75.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "flow_dependent")
+                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "flow_dependent")
             End If
         End If
 
         ' These coordinates reduce to X0 and Y0 and must stay equal to them so the opening lines
         ' up with the hole.
-        o75.gSupplyExtract(oXML, "Blower", "Blower Inlet:1", False, False, True, dInWdth, dInWdth, 0.5 * dCasingLng + dInXOff - 0.5 * dInWdth, 0.5 * dCasingWdth + dInYOff - 0.5 * dInWdth, 2 * dZSz, "", "normal", "x", "high", "constant")
-        If bUO_In = False Then o75.gSupplyExtract(oXML, "Blower", "Blower Inlet:2", False, False, True, dInWdth, dInWdth, 0.5 * dCasingLng + dInXOff - 0.5 * dInWdth, 0.5 * dCasingWdth + dInYOff - 0.5 * dInWdth, dZSz, "", "normal", "x", "high", "constant")
+        oFloXML.gSupplyExtract(oXML, "Blower", "Blower Inlet:1", False, False, True, dInWdth, dInWdth, 0.5 * dCasingLng + dInXOff - 0.5 * dInWdth, 0.5 * dCasingWdth + dInYOff - 0.5 * dInWdth, 2 * dZSz, "", "normal", "x", "high", "constant")
+        If bUO_In = False Then oFloXML.gSupplyExtract(oXML, "Blower", "Blower Inlet:2", False, False, True, dInWdth, dInWdth, 0.5 * dCasingLng + dInXOff - 0.5 * dInWdth, 0.5 * dCasingWdth + dInYOff - 0.5 * dInWdth, dZSz, "", "normal", "x", "high", "constant")
 
-        o75.gAssembly(oXML, "Casing", 0, 0, 0, "", "Fan Material", False, False, "", "", "", "")
-        o75.gCuboid(oXML, "Casing", dCasingLng, dCasingWdth, dCasingHt, 0, 0, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
-        o75.gHoleCub(oXML, "Casing", "Blower Inlet", "z_direction", X0, Y0, dInWdth, dInWdth, "open", "enclosure_set", "low_face", dCasingHt, "")
+        oFloXML.gAssembly(oXML, "Casing", 0, 0, 0, "", "Fan Material", False, False, "", "", "", "")
+        oFloXML.gCuboid(oXML, "Casing", dCasingLng, dCasingWdth, dCasingHt, 0, 0, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
+        oFloXML.gHoleCub(oXML, "Casing", "Blower Inlet", "z_direction", X0, Y0, dInWdth, dInWdth, "open", "enclosure_set", "low_face", dCasingHt, "")
         If bUO_In = True Then
-            o75.gCuboid(oXML, "Casing-Center", dInWdth, dInWdth, 2 * dZSz, X0, Y0, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
+            oFloXML.gCuboid(oXML, "Casing-Center", dInWdth, dInWdth, 2 * dZSz, X0, Y0, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
         Else
-            o75.gCuboid(oXML, "Casing-Center", dInWdth, dInWdth, dZSz, X0, Y0, dZSz, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
+            oFloXML.gCuboid(oXML, "Casing-Center", dInWdth, dInWdth, dZSz, X0, Y0, dZSz, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
         End If
 
-        o75.aMaterial(oXML, "Fan Material", 3, 0, 0, False, 0, 0, 3000, 200, "Fan Surface")
-        o75.aSurface(oXML, "Fan Surface", 0.8, 0, -1, {128, 128, 128})
+        oFloXML.aMaterial(oXML, "Fan Material", 3, 0, 0, False, 0, 0, 3000, 200, "Fan Surface")
+        oFloXML.aSurface(oXML, "Fan Surface", 0.8, 0, -1, {128, 128, 128})
 
-        o75.gRegion(oXML, "Blower Grid", dCasingLng, dCasingWdth, dCasingHt, 0, 0, 0, True, True, False, "Blower-Grid", "Blower-Grid", "Blower-Grid:Z", "Casing")
+        oFloXML.gRegion(oXML, "Blower Grid", dCasingLng, dCasingWdth, dCasingHt, 0, 0, 0, True, True, False, "Blower-Grid", "Blower-Grid", "Blower-Grid:Z", "Casing")
         ' The inlet-to-hub annulus is split into iSrfcsPerQuad cells. The defaults give (86 - 35)
         ' / 2 / 3 = 8.5 mm.
-        o75.aGridConstraint(oXML, "Blower-Grid", 0, 0.5 * (dInWdth - dInDia) / iSrfcsPerQuad, 0.001, iSrfcsPerQuad, dCasingLng * 0.25)
-        o75.aGridConstraint(oXML, "Blower-Grid:Z", 5, 0, 0.00001, iSrfcsPerQuad, (dCasingLng * 0.1))
+        oFloXML.aGridConstraint(oXML, "Blower-Grid", 0, 0.5 * (dInWdth - dInDia) / iSrfcsPerQuad, 0.001, iSrfcsPerQuad, dCasingLng * 0.25)
+        oFloXML.aGridConstraint(oXML, "Blower-Grid:Z", 5, 0, 0.00001, iSrfcsPerQuad, (dCasingLng * 0.1))
 
         BuildFacetedInlet(oXML, "Casing", iOutletConnectionLevel, dInWdth, dInDia, dCasingHt, 0.5 * dCasingLng + dInXOff, 0.5 * dCasingWdth + dInYOff)
 
         If bEnc = True Then
-            o75.gEnclosure(oXML, "Outlet Duct", dEncLng, dOutLng, dOutWdth, 0.001, "external", True, "", {3, 3, 0, 0, 0, 0}, "", dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), "Casing", False, False, "", "", "", "")
+            oFloXML.gEnclosure(oXML, "Outlet Duct", dEncLng, dOutLng, dOutWdth, 0.001, "external", True, "", {3, 3, 0, 0, 0, 0}, "", dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), "Casing", False, False, "", "", "", "")
         End If
 
         oXML.save(sXMLPath)
@@ -181,9 +180,9 @@ Public Class Form1
         If SaveFloXML.ShowDialog() <> DialogResult.OK Then Exit Sub
         If SaveFloXML.FileName.ToString.Length > 0 Then
             Dim sFullPath As String = SaveFloXML.FileName
-            Dim oFSO As Object = My.Computer.FileSystem.GetFileInfo(sFullPath)
+            Dim oFile As Object = My.Computer.FileSystem.GetFileInfo(sFullPath)
             ' The model name is the file name up to its first dot, so "a.b.xml" becomes "a".
-            sXMLNm = Split(oFSO.Name, ".")(0)
+            sXMLNm = Split(oFile.Name, ".")(0)
             CreateBlower(sXMLNm, sFullPath, oFanCurve)
         End If
     End Sub
@@ -325,7 +324,7 @@ Public Class Form1
             dRadUsed As Double, dRadB As Double, dRadStep As Double, dTheta As Double, dIncDx As Double, dIncDy As Double, I As Integer,
             iCbrQuadCtr As Integer, dTempX1 As Double, dTempY1 As Double
 
-        Dim oFXML As New FloXML74
+        Dim oFloXML As New FloXML74
         sPreNm = "Faceted Inlet"
 
         pi = 4 * Atan(1)
@@ -345,14 +344,14 @@ Public Class Form1
         ' Starts at half a facet because the first facet is centred on the quarter's axis.
         d1stCbrWdth = dFacetDepth / 2
 
-        oFXML.aGridConstraint(oXML, sPreNm & "-Grid", 3, 0, 0.0001, 0, 0)
+        oFloXML.aGridConstraint(oXML, sPreNm & "-Grid", 3, 0, 0.0001, 0, 0)
 
-        oFXML.gAssembly(oXML, sPreNm, dXCrnrLc, dYCrnrLc, 0, sAssyNm, "", False, False, "", "", "", "")
+        oFloXML.gAssembly(oXML, sPreNm, dXCrnrLc, dYCrnrLc, 0, sAssyNm, "", False, False, "", "", "", "")
 
-        oFXML.gAssembly(oXML, "Quad:1", 0, 0, 0, sPreNm, "", False, False, "", "", "", {1, 0, 0, 0, 1, 0, 0, 0, 1})
-        oFXML.gAssembly(oXML, "Quad:2", 0, 0, 0, sPreNm, "", False, False, "", "", "", {0, -1, 0, 1, 0, 0, 0, 0, 1})
-        oFXML.gAssembly(oXML, "Quad:3", 0, 0, 0, sPreNm, "", False, False, "", "", "", {-1, 0, 0, 0, -1, 0, 0, 0, 1})
-        oFXML.gAssembly(oXML, "Quad:4", 0, 0, 0, sPreNm, "", False, False, "", "", "", {0, 1, 0, -1, 0, 0, 0, 0, 1})
+        oFloXML.gAssembly(oXML, "Quad:1", 0, 0, 0, sPreNm, "", False, False, "", "", "", {1, 0, 0, 0, 1, 0, 0, 0, 1})
+        oFloXML.gAssembly(oXML, "Quad:2", 0, 0, 0, sPreNm, "", False, False, "", "", "", {0, -1, 0, 1, 0, 0, 0, 0, 1})
+        oFloXML.gAssembly(oXML, "Quad:3", 0, 0, 0, sPreNm, "", False, False, "", "", "", {-1, 0, 0, 0, -1, 0, 0, 0, 1})
+        oFloXML.gAssembly(oXML, "Quad:4", 0, 0, 0, sPreNm, "", False, False, "", "", "", {0, 1, 0, -1, 0, 0, 0, 0, 1})
 
         For I = 1 To iCbrQuadCtr
             ' Each step turns the facet by 2*pi/iFac, which is 30 degrees for 12 facets. With 86
@@ -366,14 +365,14 @@ Public Class Form1
             dTempY1 = 0.5 * dInletDia - d1stCbrWdth
 
             For J As Integer = 1 To 4
-                oFXML.gPrism(oXML, "Inlet-Prism:" & CStr(I), dIncDy, dIncDx, dZSz, dRadUsed,
+                oFloXML.gPrism(oXML, "Inlet-Prism:" & CStr(I), dIncDy, dIncDx, dZSz, dRadUsed,
                 d1stCbrWdth, 0, "", 0, "", "all", "", "all", "", "",
                 "all", sPreNm & "-Grid", sPreNm & "-Grid", "", "Quad:" & CStr(J),
                 {-1, 0, 0, 0, -1, 0, 0, 0, 1})
                 ' A filler cuboid is added only while a positive gap remains, so no zero or
                 ' negative size is written.
                 If dTempY1 > 0 Then
-                    oFXML.gCuboid(oXML, "Inlet-Cub:" & CStr(I), dIncDy, dTempY1, dZSz, dRadUsed - dIncDy, d1stCbrWdth, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Quad:" & CStr(J), "")
+                    oFloXML.gCuboid(oXML, "Inlet-Cub:" & CStr(I), dIncDy, dTempY1, dZSz, dRadUsed - dIncDy, d1stCbrWdth, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Quad:" & CStr(J), "")
                 End If
             Next
 
@@ -392,11 +391,11 @@ Public Class Form1
         ' The hub cell size is half the smaller facet extent. A 35 mm hub with 12 facets gives
         ' 4.69 / 2, about 2.34 mm.
         If dIncDx < dIncDy Then dTempX1 = dIncDx / 2
-        oFXML.aGridConstraint(oXML, "Hub-Grid", 0, dTempX1, 0.0001, 0, 0)
+        oFloXML.aGridConstraint(oXML, "Hub-Grid", 0, dTempX1, 0.0001, 0, 0)
 
         ' Callers pass the inlet centre as dXCrnrLc and dYCrnrLc, so the hub is centred on the
         ' inlet.
-        oFXML.gCylinder(oXML, "Hub", 0.5 * dHubDia, dZSz, CStr(iFac) & " facets", dXCrnrLc, dYCrnrLc, 0, "", 0, "", False, "", "", "", "", "", "Casing", "")
+        oFloXML.gCylinder(oXML, "Hub", 0.5 * dHubDia, dZSz, CStr(iFac) & " facets", dXCrnrLc, dYCrnrLc, 0, "", 0, "", False, "", "", "", "", "", "Casing", "")
     End Sub
 
 
