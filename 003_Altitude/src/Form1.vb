@@ -40,7 +40,7 @@ Public Class Form1
         ' Import the CSV, if CSV is not properly formatted, then do not try to plot...
         Dim oFanCurve = CSVToArray(sCSVPath)
         ' So, this is a convoluted way to ask: (1) if oFanCurve is an array, then (2) move on to plotting
-        Dim oFC_X, oFC_Y As Double
+        Dim dFC_X, dFC_Y As Double
         ' CSVToArray returns a String ("" or a message) on any failure, so IsArray is the only
         ' success test.
         If IsArray(oFanCurve) Then
@@ -67,32 +67,32 @@ Public Class Form1
             For i = LBound(oFanCurve) To UBound(oFanCurve)
                 ' Cells hold strings from Split and become Double on assignment. LBound of the
                 ' first dimension is 0, so this reads column 0 and the next line reads column 1.
-                oFC_X = oFanCurve(i, LBound(oFanCurve))
-                oFC_Y = oFanCurve(i, LBound(oFanCurve) + 1)
+                dFC_X = oFanCurve(i, LBound(oFanCurve))
+                dFC_Y = oFanCurve(i, LBound(oFanCurve) + 1)
 
                 ' Update the mins max
-                If oFC_X > dFC_X_Max Then dFC_X_Max = oFC_X
-                If oFC_Y > dFC_Y_Max Then dFC_Y_Max = oFC_Y
+                If dFC_X > dFC_X_Max Then dFC_X_Max = dFC_X
+                If dFC_Y > dFC_Y_Max Then dFC_Y_Max = dFC_Y
 
                 ' Add points to the Chart
                 ' Note to self: AddXY(X-Value, Y-Value, Optional Label)
-                ChartPvsV.Series(0).Points.AddXY(oFC_X, oFC_Y)
+                ChartPvsV.Series(0).Points.AddXY(dFC_X, dFC_Y)
                 ' Each point goes to both the marker series and its spline line.
-                ChartPvsV.Series(2).Points.AddXY(oFC_X, oFC_Y)
+                ChartPvsV.Series(2).Points.AddXY(dFC_X, dFC_Y)
 
                 ' Only plot the max pressures if the TB boxes are:
                 '   (1) numeric (validation)
                 If IsNumeric(TBHAPlot.Text) And IsNumeric(TBSLPlot.Text) Then
 
                     ' Scale the pressures from the HA -> SL:
-                    oFC_Y = oFC_Y * CDbl(TBHAPlot.Text) / CDbl(TBSLPlot.Text)
+                    dFC_Y = dFC_Y * CDbl(TBHAPlot.Text) / CDbl(TBSLPlot.Text)
 
                     ' Plot the scaled data point
-                    ChartPvsV.Series(1).Points.AddXY(oFC_X, oFC_Y)
-                    ChartPvsV.Series(3).Points.AddXY(oFC_X, oFC_Y)
+                    ChartPvsV.Series(1).Points.AddXY(dFC_X, dFC_Y)
+                    ChartPvsV.Series(3).Points.AddXY(dFC_X, dFC_Y)
 
                     ' Track the pressure max for the results.
-                    If oFC_Y > dFC_Y_Max Then dFC_Y_Max = oFC_Y
+                    If dFC_Y > dFC_Y_Max Then dFC_Y_Max = dFC_Y
                 End If
 
             Next i
@@ -276,12 +276,11 @@ Public Class Form1
         Dim dAltitudeInput, dAirTempInput As Double
         ' Absolute zero in degC is the lower bound for the input temperature.
         Dim dAirMinTemp As Double = -273.15
-        Dim dDensityExpCalc, dDensExp, dvarAirDensityCalc As Double ' So, this is a simple way of describing what type of variable you may expect here... the exp is conditional, so that all conditions that may or may not apply ahve a variable, always a good philosophy when building the module
+        Dim dDensityExpCalc, dDensExp, dBaroFactor As Double ' So, this is a simple way of describing what type of variable you may expect here... the exp is conditional, so that all conditions that may or may not apply ahve a variable, always a good philosophy when building the module
         Dim dvarAirDensitySeaLevel, dvarAirDensityAltitude As Double
         Dim dCConstProp As Double
         Dim dDensFuncTAD, dConstTAD As Double
         Dim dTAD, dPressFuncTAD, dPressTAD, dPressFuncVAR, dPressVAR As Double
-        Dim ADSTVAR, ADATVAR, TADVAR, PRESSVAR, PRESSDIFF, PRESSDIFFTAD As Double
 
         Dim iSigDig As Integer
 
@@ -325,14 +324,14 @@ Public Class Form1
         ' Isothermal barometric factor exp(-g h / (R T)) at the user temperature. At 10000 m and
         ' 30 degC it is exp(-98100 / 87004.05), which is about 0.3238. The sea-level density
         ' 1.1646 then becomes about 0.3771 kg/m^3.
-        dvarAirDensityCalc = Math.Exp(-dDensityExpCalc)
+        dBaroFactor = Math.Exp(-dDensityExpCalc)
 
         ' Remember rounding occurs on the base values first - to reduce rounding errors - otherwise we WILL get nasty valus w rouding errors, just ask nasa...
         '   so changing your sigfig at this juncture can have unintended consequences...hence - iSigFig is up top
-        dvarAirDensityAltitude = Math.Round((dvarAirDensitySeaLevel * dvarAirDensityCalc), iSigDig)
+        dvarAirDensityAltitude = Math.Round((dvarAirDensitySeaLevel * dBaroFactor), iSigDig)
         ' Pressure at altitude under the same isothermal factor. At 10000 m and 30 degC this is
         ' about 32812 Pa.
-        dCConstProp = Math.Round((101325 * dvarAirDensityCalc), iSigDig)
+        dCConstProp = Math.Round((101325 * dBaroFactor), iSigDig)
 
 
         ' Next lets project off on the math paths -> with each parallels: (conditional statements (0-11000, 11000-25000 and >25000 m for the altitude
@@ -364,12 +363,12 @@ Public Class Form1
             ' with altitude from a 22650 Pa base.
             dTAD = -56.46
             dConstTAD = Math.Round((1 / (273.15 + dTAD)), iSigDig)
-            TADVAR = (1.73 - (0.000157 * dAltitudeInput))
-            PRESSVAR = Math.Exp(TADVAR)
-            PRESSDIFF = (22650 * PRESSVAR)
-            PRESSDIFFTAD = (287 * (273.15 + dTAD))
-            dDensFuncTAD = Math.Round((PRESSDIFF / PRESSDIFFTAD), iSigDig)
-            dPressTAD = Math.Round((22650 * PRESSVAR), iSigDig)
+            dPressFuncTAD = (1.73 - (0.000157 * dAltitudeInput))
+            dPressTAD = Math.Exp(dPressFuncTAD)
+            dPressFuncVAR = (22650 * dPressTAD)
+            dPressVAR = (287 * (273.15 + dTAD))
+            dDensFuncTAD = Math.Round((dPressFuncVAR / dPressVAR), iSigDig)
+            dPressTAD = Math.Round((22650 * dPressTAD), iSigDig)
         End If
 
         If dAltitudeInput > 25000 Then
@@ -377,9 +376,9 @@ Public Class Form1
             ' negative power of absolute temperature over 216.6 K.
             dTAD = Math.Round((-131.21 + (0.00299 * dAltitudeInput)), iSigDig)
             dConstTAD = Math.Round((1 / (273.15 + dTAD)), iSigDig)
-            ADSTVAR = (2488 * (((dTAD + 273.15) / 216.6) ^ -11.388))
-            ADATVAR = (287 * (273.15 + dTAD))
-            dDensFuncTAD = Math.Round((ADSTVAR / ADATVAR), iSigDig)
+            dPressFuncVAR = (2488 * (((dTAD + 273.15) / 216.6) ^ -11.388))
+            dPressVAR = (287 * (273.15 + dTAD))
+            dDensFuncTAD = Math.Round((dPressFuncVAR / dPressVAR), iSigDig)
             dPressTAD = Math.Round((2488 * (((dTAD + 273.15) / 216.6) ^ -11.388)), iSigDig)
         End If
 
@@ -415,11 +414,11 @@ Public Class Form1
 
     Private Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
         Dim oFanCurve As Object
-        Dim dCSVSea, dCSVAlt, oFC_X, oFC_Y As Double
+        Dim dCSVSea, dCSVAlt, dFC_X, dFC_Y As Double
         Dim dRatioFilter As Double
         Dim iLoop As Integer ' loop through the data for the csv export
         ' This is for the pbrs compat.
-        Dim sTitle As String
+        Dim sExportPath As String
         Dim oFile As Object = Nothing
 
         Dim fso As Object : fso = CreateObject("Scripting.FileSystemObject")
@@ -436,10 +435,9 @@ Public Class Form1
 
                     If SaveCSV.ShowDialog() <> DialogResult.OK Then Exit Sub
                     If SaveCSV.FileName.ToString().Length > 0 Then
-                        sTitle = SaveCSV.FileName
+                        sExportPath = SaveCSV.FileName
                         ' Opened with overwrite, so an existing file at this path is replaced.
-                        oFile = fso.createtextfile(sTitle, True)
-                        Dim oStream As StreamWriter
+                        oFile = fso.createtextfile(sExportPath, True)
 
                         ' Now for the new data process: (perfecto w PBRS app)
                         oFanCurve = CSVToArray(TBCSV.Text)
@@ -453,13 +451,13 @@ Public Class Form1
                         ' So, we need to scale only the pressure, and output the volume flow as is
                         For iLoop = LBound(oFanCurve) To UBound(oFanCurve)
                             ' like a select case see how the radio button logic is done?  no need to dim in the loop.....
-                            oFC_X = oFanCurve(iLoop, LBound(oFanCurve, 2))
+                            dFC_X = oFanCurve(iLoop, LBound(oFanCurve, 2))
                             ' The Y cell is a string and is converted to a number by the
                             ' multiplication.
-                            oFC_Y = oFanCurve(iLoop, LBound(oFanCurve, 2) + 1) * dRatioFilter
+                            dFC_Y = oFanCurve(iLoop, LBound(oFanCurve, 2) + 1) * dRatioFilter
 
                             ' Six fixed decimals per field, written as X,Y with no header line.
-                            oFile.writeline(Format(oFC_X, "0.000000") & "," & Format(oFC_Y, "0.000000"))
+                            oFile.writeline(Format(dFC_X, "0.000000") & "," & Format(dFC_Y, "0.000000"))
                         Next iLoop
                         oFile.close()
                         ' Then we will scale the Y (Pressure) column to that of the High Altitude Load on our fan ratio CSV file.
