@@ -23,13 +23,11 @@ Public Class Form1
         Dim dZL As Double = TBZ.Text 'm 
         Dim lUpper As Long = UBound(oInput, 1)
 
-        ' Despite their names these hold sum(v*P), sum(v^2), sum(v^3), sum(v^4) and sum(v^2*P), in
-        ' that order.
-        Dim dXsum As Double = 0
-        Dim dX2sum As Double = 0
-        Dim dY2sum As Double = 0
-        Dim dXY2sum As Double = 0
-        Dim dXYsum As Double = 0
+        Dim dVPsum As Double = 0
+        Dim dV2sum As Double = 0
+        Dim dV3sum As Double = 0
+        Dim dV4sum As Double = 0
+        Dim dV2Psum As Double = 0
 
         Dim iX = LBound(oInput, 2)
         Dim iY = UBound(oInput, 2)
@@ -37,11 +35,11 @@ Public Class Form1
         Dim i As Long
         For i = LBound(oInput, 1) To UBound(oInput, 1)
 
-            dXsum = dXsum + oInput(i, iX) * oInput(i, iY)
-            dX2sum = dX2sum + oInput(i, iX) * oInput(i, iX)
-            dY2sum = dY2sum + (oInput(i, iX) * oInput(i, iX) * oInput(i, iX))
-            dXY2sum = dXY2sum + (oInput(i, iX) * oInput(i, iX) * oInput(i, iX) * oInput(i, iX))
-            dXYsum = dXYsum + (oInput(i, iX) * oInput(i, iX) * oInput(i, iY))
+            dVPsum = dVPsum + oInput(i, iX) * oInput(i, iY)
+            dV2sum = dV2sum + oInput(i, iX) * oInput(i, iX)
+            dV3sum = dV3sum + (oInput(i, iX) * oInput(i, iX) * oInput(i, iX))
+            dV4sum = dV4sum + (oInput(i, iX) * oInput(i, iX) * oInput(i, iX) * oInput(i, iX))
+            dV2Psum = dV2Psum + (oInput(i, iX) * oInput(i, iX) * oInput(i, iY))
 
         Next
 
@@ -51,11 +49,11 @@ Public Class Form1
         ' Solves the two normal equations by elimination, and acoef/bcoef gives A. With fewer than
         ' two distinct nonzero velocities the denominators are zero and the result is NaN or
         ' Infinity.
-        acoef = dXYsum / dXY2sum - dY2sum / dXY2sum * (dXsum / dX2sum)
-        bcoef = 1 - dY2sum / dXY2sum * (dY2sum / dX2sum)
+        acoef = dV2Psum / dV4sum - dV3sum / dV4sum * (dVPsum / dV2sum)
+        bcoef = 1 - dV3sum / dV4sum * (dV3sum / dV2sum)
 
         Dim Dpdz As Double = acoef / bcoef 'pa/m
-        Dim Dpdr As Double = (dXsum - Dpdz * dY2sum) / dX2sum 'pa/m
+        Dim Dpdr As Double = (dVPsum - Dpdz * dV3sum) / dV2sum 'pa/m
 
         ' Example: rho 1.1614, mu 1.84e-5, A 10 and B 5 give a_resil 17.22 and b_resil 543478.
         Dim a_resil As Double = 2 * Dpdz / dRho 'for flotherm
@@ -75,12 +73,12 @@ Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Rebuilds pressure from coefficients in GetABCoeff's order. With the example at v = 2: dVel
-    ''' 126239, dP 4.305 + 17.22 = 21.525, and dPress 0.5*21.525*1.1614*4 = 50, which equals 10*4 +
-    ''' 5*2.
+    ''' Rebuilds pressure from coefficients in GetABCoeff's order. With the example at v = 2:
+    ''' dReynolds (rho*v/mu) 126239, dP 4.305 + 17.22 = 21.525, and dPress 0.5*21.525*1.1614*4 =
+    ''' 50, which equals 10*4 + 5*2.
     ''' </summary>
     Private Function oCurveFit(ByVal acoeff As Double, ByVal bcoeff As Double, ByVal vIn As Object)
-        Dim dVel As Double
+        Dim dReynolds As Double
         Dim dP As Double
 
         Dim iX As Integer
@@ -95,16 +93,16 @@ Public Class Form1
         Dim dMu As Double = TBVisc.Text
         Dim dZL As Double = TBZ.Text
 
-        Dim velovity As Double
+        Dim dVelocity As Double
         For x As Integer = LBound(vIn, 1) To UBound(vIn, 1) Step 1
 
-            velovity = vIn(x, iX)
-            dVel = (dRho * vIn(x, iX)) / (dMu)
+            dVelocity = vIn(x, iX)
+            dReynolds = (dRho * vIn(x, iX)) / (dMu)
 
-            If dVel = 0 Then
+            If dReynolds = 0 Then
                 dP = 0
             Else
-                dP = acoeff / dVel + bcoeff
+                dP = acoeff / dReynolds + bcoeff
             End If
 
             'flotherm
@@ -116,7 +114,7 @@ Public Class Form1
                 dPress = dPress * dZL
             End If
 
-            oOutput(x, 0) = velovity
+            oOutput(x, 0) = dVelocity
             oOutput(x, 1) = dPress
 
         Next x
