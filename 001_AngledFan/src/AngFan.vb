@@ -85,13 +85,13 @@ Public Class AngFan
     End Function
 
     Function SwirlComponents(ByVal dXpos As Double, ByVal dYPos As Double, ByVal dOd As Double, ByVal dHD As Double, ByVal dAngDeg As Double, ByVal lNumSrc As Long, ByVal dEstVolRate As Double, ByVal vFC As Object, ByVal dSwirlVel As Double, ByVal bISCW As Boolean) As Object
-        Dim dPi As Double = 3.14159265358979, dAngRad As Double, dHubRatio As Double, dRhoAir As Double = 1.1614, _
-            dArea As Double, dTheoVel As Double, dSlope As Double, dRefPress As Double, dEq1C1 As Double, dEq1C2 As Double, dEq1VMag As Double, _
+        Dim dPi As Double = 3.14159265358979, dRhoAir As Double = 1.1614, _
+            dArea As Double, dRefPress As Double, _
             dCA As Double, dSA As Double, dUVel As Double, dSwirlx As Double, dSwirly As Double, _
-            lCntr As Long, dSrcArea As Double, dSrcVol As Double, dSrcVGap As Double, dSrcVelX As Double, dSrcVelZ As Double, _
-            dSrcVelY As Double, bCW As Boolean
-        Dim dOutArray As Object, dStallRate As Double, dMaxFlow As Double, dP0Pts As Double, dEstVelmag As Double, dXPEst As Double, dYPEst As Double, dPosRad As Double, dSwirlSrcX As Double, dSwirlSrcY As Double
-        Dim dSAFan As Double, dCAFan As Double, dSwirlFixX As Double, dSwirlFixY As Double, dPVEst As Double, dEstFanEff As Double, dRadComp As Double
+            lCntr As Long, dSrcVelX As Double, dSrcVelZ As Double, _
+            dSrcVelY As Double
+        Dim dOutArray As Object, dStallRate As Double, dMaxFlow As Double, dP0Pts As Double, dEstVelmag As Double, dPosRad As Double, dSwirlSrcX As Double, dSwirlSrcY As Double
+        Dim dSAFan As Double, dCAFan As Double, dSwirlFixX As Double, dPVEst As Double, dEstFanEff As Double, dRadComp As Double
 
         dSAFan = Math.Sin(dAngDeg * dPi / 180)
         dCAFan = Math.Cos(dAngDeg * dPi / 180)
@@ -204,7 +204,7 @@ Public Class AngFan
         Dim Points As Object, CntrCntr As Long
         Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double
         Dim dYCont As Double, dXCont As Double, dZCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
-        Dim dScndCntrY As Double, dScndCntrZ As Double, dLowYpos As Double, dLowYDims As Double, dModDpth As Double
+        Dim dLowYpos As Double, dLowYDims As Double
         Dim dHubDpth As Double
 
         dAngRad = dAng * dPi / 180
@@ -312,19 +312,16 @@ Public Class AngFan
     ''' column 1 by dYCont. Column 2 is a height in whole dYCont cells, and column 3 is the type.
     ''' </summary>
     Function v4FacetFanPoints(ByVal dOd As Double, ByVal dDpth As Double, ByVal dHD As Double, ByVal dAngDeg As Double, ByVal nStps As Long)
-        Dim Points As Object, CntrCntr As Integer, CntrDpth As Long, ctrHt As Long
+        Dim CntrCntr As Integer
         Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double, dTanAng As Double
-        Dim dYCont As Double, dXCont As Double, dZCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
-        Dim dXZRatio As Double, dXSTartLen As Double, dZStartLen As Double
-        Dim dXHubVec As Double, dYHubVec As Double, dZHubVec As Double, T As Double
-        Dim dYIntercept As Double, dZIntercept As Double, dXIntercept As Double, dYInters As Double, dYChPoint As Double, dZInters As Double
-        Dim dSwirlZChPoint As Double, dChPointLow As Double, dChPointHigh As Double, ctrHalfPan As Integer, ctrFullPan As Integer, ctrRem As Integer
+        Dim dYCont As Double, dXCont As Double, dZCont As Double, dCuboidX As Double, dCuboidZ As Double
+        Dim dYHubVec As Double, dZHubVec As Double
+        Dim dYIntercept As Double, dZIntercept As Double, dXIntercept As Double, dYChPoint As Double
+        Dim ctrHalfPan As Integer, ctrFullPan As Integer, ctrRem As Integer
         Dim lctrCollPan As Integer, ctrCollPan As Integer, ctrDepthPan As Long, lBandWidth As Long
-        Dim dSlope As Double, d2Slope As Double, dXHub As Double, dYHub As Double, dRadStatCut As Double, lHeight As Double
-        Dim dXSTartXHigh As Double, dZStartXHigh As Double, dInterVals As Double, dEval As Double, dHalfHubD As Double
+        Dim dRadStatCut As Double, lHeight As Double
         Dim lIHSq As Integer, ndSFPt As Long, lGeomSwitch As Integer
-        Dim nOutArray As Object, lOptArray As Object, ctrFinal As Long, bCollTest As Boolean, dCollInt As Double
-        Dim dCollThird As Double, dCollVal As Double, dCollHalfOD As Double
+        Dim nOutArray As Object, lOptArray As Object, ctrFinal As Long
 
         dAngRad = dAngDeg * dPi / 180
         dSin = Math.Sin(dAngRad)
@@ -337,10 +334,8 @@ Public Class AngFan
 
         dYIntercept = 0
         dZIntercept = -(dOd * dSin)
-        dXHubVec = 0
         dZHubVec = dOd * dCos + dDpth * dSin
         dYHubVec = dDpth * dCos
-        dXZRatio = dOd
         ' Here dZCont is dOd * cos / nStps. For dOd 0.1, dDpth 0.02, 30 degrees and nStps 10:
         ' ctrHalfPan is 11, ctrFullPan is 1, lctrCollPan is Floor(10 - 1) = 9, and ctrRem is 1.
         ctrHalfPan = Math.Floor((dZHubVec - dYIntercept) / dZCont)
@@ -351,17 +346,12 @@ Public Class AngFan
         ' which is 0.025.
         ctrCollPan = Math.Floor(dDpth / dCos / dYCont)
         ctrDepthPan = Math.Floor((dYHubVec - dZIntercept) / dYCont)
-        dSlope = dTanAng
-        d2Slope = (-1 / dTanAng)
-        dXHub = dOd * (dCos + dSin * dTanAng)
-        dYHub = dDpth * (dSin + dCos / dTanAng)
         lBandWidth = ctrHalfPan * ctrDepthPan
         dRadStatCut = (ctrCollPan - 0.5) * dYCont * dCos
         ReDim nOutArray(lBandWidth - 1, 3)
         ndSFPt = 0
 
         For CntrCntr = 1 To ctrFullPan
-            dCuboidY = 0.5 * dXCont
             dCuboidZ = (CntrCntr - 0.5) * dZCont
             dCuboidX = -(CntrCntr - 0.5) * dYCont
             dYChPoint = dCuboidZ / dTanAng - dCuboidX
@@ -380,7 +370,6 @@ Public Class AngFan
             ndSFPt = ndSFPt + 1
         Next
         For CntrCntr = 1 To lctrCollPan
-            dCuboidY = 0.5 * dXCont
             dCuboidZ = ((ctrFullPan + CntrCntr) - 0.5) * dZCont
             dCuboidX = -((ctrFullPan + CntrCntr) - 0.5) * dYCont
             lHeight = (ctrCollPan + 1) * dYCont
@@ -394,7 +383,6 @@ Public Class AngFan
         Next
         If dDpth <> 0 Then
             For CntrCntr = 1 To ctrRem
-                dCuboidY = 0.5 * dXCont
                 dCuboidZ = ((lctrCollPan + ctrFullPan + CntrCntr) - 0.5) * dZCont
                 dCuboidX = (dCuboidZ - dOd * (dCos + dSin * dTanAng)) / dTanAng
                 ' Snaps to one and a half cells above the cell boundary at or below the computed
@@ -439,12 +427,12 @@ Public Class AngFan
                                   ByVal dAng As Double, ByVal nStps As Long, ByVal bSwirl As Boolean, ByVal dEstVolRate As Double, _
                                   ByVal vFC As Object, ByVal dSwirlVel As Double, ByVal b2D As Boolean, ByVal b4Fac As Boolean, ByVal bisCW As Boolean)
 
-        Dim oFlo As New FloXML74(), ReportFile As Object, FS As Object, FileData As Object, CntrCntr As Long, sFileNm As String
-        Dim AngFanPoints, Points As Object, CntrGeom As Long, Swirly As Boolean = False
-        Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double, lIHSq As Long, lSrcNum As Long, ctrSrc As Long
-        Dim dXCont As Double, dYCont As Double, dZCont As Double, dCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
-        Dim dStrtZ As Double, dOgZ As Double, dXVel As Double, dYVel As Double, dZVel As Double, SwirlVel As Object
-        Dim dSwirlx As Double, dSwirly As Double, dSwirlz As Double
+        Dim oFlo As New FloXML74(), ReportFile As Object, FS As Object, CntrCntr As Long, sFileNm As String
+        Dim AngFanPoints As Object, CntrGeom As Long, Swirly As Boolean = False
+        Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double, lSrcNum As Long, ctrSrc As Long
+        Dim dXCont As Double, dYCont As Double, dZCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
+        Dim dStrtZ As Double, SwirlVel As Object
+        Dim dSwirlx As Double, dSwirly As Double
 
         dAngRad = dAng * dPi / 180
         dSin = Math.Sin(dAngRad)
@@ -543,7 +531,6 @@ Public Class AngFan
                     ' SwirlComponents sees the position in the fan plane and measures it from the
                     ' axis at dOd / 2.
                     dSwirly = AngFanPoints(CntrCntr, 1) * dCos - AngFanPoints(CntrCntr, 2) * dSin
-                    dSwirlz = AngFanPoints(CntrCntr, 1) * dSin + AngFanPoints(CntrCntr, 2) * dCos
                     SwirlVel = SwirlComponents(dSwirlx, dSwirly, dOd, dHD, dAng, ctrSrc, dEstVolRate, vFC, dSwirlVel, bisCW)
                     ' aXYZVelQSource writes nothing when a source attribute of this name already
                     ' exists in the document, so earlier values are kept, not replaced.
@@ -572,17 +559,13 @@ Public Class AngFan
         Dim Points As Object, CntrCntr As Integer, CntrDpth As Integer, CntrHt As Integer
         Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double
         Dim dYCont As Double, dXCont As Double, dZCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
-        Dim dXZRatio As Double, dXSTartLen As Double, dZStartLen As Double
-        Dim dXHubVec As Double, dYHubVec As Double, dZHubVec As Double, T As Double
-        Dim dYIntercept As Double, dZIntercept As Double, dYInters As Double, dYChPoint As Double, dZInters As Double, dZChPoint As Double
-        Dim dSwirlZChPoint As Double, dChPointLow As Double, dChPointHigh As Double, ctrHalfPan As Integer, ctrFullPan As Integer, ctrRem As Integer, ctrDisDpth As Integer, ctrDepthPan As Long
-        Dim dXSTartXHigh As Double, dZStartXHigh As Double, dInterVals As Double, dEval As Double, dHalfHubD As Double, DisDpth As Double
-        Dim lIHSq As Integer, ndSFPt As Long, dCirclZ As Double, dDisHt As Long, dStrtYPt As Double, dHubRadLim As Double, dDiscHub As Double, dYDiscHub As Double, DistFrmCntre As Double, dRadStatCut As Double
-        Dim nOutArray As Object, lOptArray As Object, CntrFinal As Long, bCollTest As Boolean, dCollInt As Double, lctrCollPan As Integer, lBandWidth As Long
-        Dim dCollThird As Double, dCollVal As Double, dCollHalfOD As Double, lGeomSwitch As Integer, dVertIntFtPll As Double, bUsing2D As Boolean
-        Dim dButZVert As Double, dTempVar As Double, dZInt As Double, dNonColHt As Double, dButYHor As Double, dTanAng As Double
-        Dim s2Curve As Double, s1curve As Double, dAbsCntr As Double, dArrayX As Double, dArrayY As Double, dArrayZ As Double, dAbsRad As Double, dTestRad As Double
-        Dim dSlope As Double, d2Slope As Double, dXHub As Double, dYHub As Double
+        Dim dYHubVec As Double, dZHubVec As Double
+        Dim dYIntercept As Double, dZIntercept As Double, dYChPoint As Double, dZChPoint As Double
+        Dim ctrHalfPan As Integer, ctrFullPan As Integer, ctrRem As Integer, ctrDisDpth As Integer, ctrDepthPan As Long
+        Dim lIHSq As Integer, ndSFPt As Long, DistFrmCntre As Double, dRadStatCut As Double
+        Dim nOutArray As Object, CntrFinal As Long, lctrCollPan As Integer, lBandWidth As Long
+        Dim lGeomSwitch As Integer, dTanAng As Double
+        Dim dArrayX As Double, dArrayY As Double, dArrayZ As Double, dAbsRad As Double, dTestRad As Double
 
         ' 2D mode forces zero depth. dDpth is ByVal, so the caller's value is unaffected. With
         ' ctrFullPan and ctrDisDpth then 0, only the ctrRem band runs: nStps rows of one depth
@@ -601,10 +584,8 @@ Public Class AngFan
         dZCont = dOd * dSin / nStps
         dYIntercept = 0
         dZIntercept = -(dOd * dSin)
-        dXHubVec = 0
         dZHubVec = dOd * dCos + dDpth * dSin
         dYHubVec = dDpth * dCos
-        dXZRatio = dOd
         ' dYCont here is dOd * cos / nStps, so this is Floor(nStps + nStps * dDpth * tan / dOd).
         ' With the same example it is Floor(10 + 1.155) = 11, ctrFullPan is Floor(1.155) = 1, and
         ' ctrRem is 11 - 1 - 1 = 9.
@@ -617,14 +598,8 @@ Public Class AngFan
             ctrFullPan = 0
         End If
         ctrRem = ctrHalfPan - ctrDisDpth - ctrFullPan
-        dCollVal = dZHubVec / dYCont
-        dCollVal = (dOd * dCos - (dYCont * ctrFullPan)) / dYCont
         lctrCollPan = Math.Floor(dDpth / dCos / dZCont)
         ctrDepthPan = Math.Floor((dYHubVec - dZIntercept) / dZCont)
-        dSlope = dTanAng
-        d2Slope = (-1 / dTanAng)
-        dXHub = dOd * (dCos + dSin * dTanAng)
-        dYHub = dDpth * (dSin + dCos / dTanAng)
         ' Buffer size only. Rows beyond ndSFPt are dropped by the copy at the end.
         lBandWidth = (ctrHalfPan * nStps * ctrDepthPan)
         ' Rotated-Z cut-off at or below which no cell becomes a source. With dOd 0.1, dDpth 0.02,
