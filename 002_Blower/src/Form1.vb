@@ -26,14 +26,14 @@ Public Class Form1
 
         Dim bUO_In As Boolean
 
-        Dim dCasingLng As Double, dCasingWdth As Double, dCasingHt As Double, dU2M As Double, dDia As Double, dInDia As Double,
-            X0 As Double, Y0 As Double, dInXOff As Double, dInYOff As Double, dInWdth As Double, dInLng As Double,
-            dOutWdth As Double, dOutLng As Double, dOutXOff As Double, dOutYOff As Double
-        Dim dEncLng As Double, dPwr As Double, iEnc As Integer, iOutletConnectionLevel As Integer
-        Dim bVltNrml As Boolean, oEnc As Object, oExtFlow As Object, dZSz As Double, bLvr As Boolean, bEnc As Boolean
+        Dim dCasingLng As Double, dCasingWdth As Double, dCasingHt As Double, dU2M As Double, dInDia As Double,
+            X0 As Double, Y0 As Double, dInXOff As Double, dInYOff As Double, dInWdth As Double,
+            dOutWdth As Double, dOutLng As Double, dOutYOff As Double
+        Dim dEncLng As Double, dPwr As Double, iOutletConnectionLevel As Integer
+        Dim dZSz As Double, bEnc As Boolean
         Dim sExcl As String, bShr As Boolean
 
-        Dim dFlow As Double, dMaxFlow As Double, dMaxPressure As Double
+        Dim dMaxFlow As Double, dMaxPressure As Double
         Dim lRow As Long
         Dim iSrfcsPerQuad As Integer = 3
 
@@ -193,7 +193,7 @@ Public Class Form1
     ''' </summary>
     Function CSVToArray(sCSVPath As String) As Object
         ' Convert the csv file to array
-        Dim lLines As Long, lRng As Long, lStrtRng As Long, lRow As Long, lCnt As Long
+        Dim lLines As Long, lRng As Long, lStrtRng As Long, lCnt As Long
         Dim oTxt As Object, oArray As Object
 
         Try

@@ -48,7 +48,7 @@ Public Class Form1
             Dim iElementCount, iOrder As Integer ' This is how many rows are in the CSV, also used to order the axis
             Dim i As Long
             ' We need to round the plot up a little, so we need to define min/max for x(Volume)/y(Pressure)
-            Dim dFC_Y_Max, dPFC_Y_Max, dFC_X_Max, dPFC_X_Max, dPFC_Y As Double
+            Dim dFC_Y_Max, dPFC_Y_Max, dFC_X_Max, dPFC_X_Max As Double
             ' First, clear the charts so that we only have a single fan curve and no extraneous points....
             With ChartPvsV
                 ' Series order comes from the designer. Series 0 and 1 are the sea-level and
