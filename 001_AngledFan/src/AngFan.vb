@@ -428,7 +428,7 @@ Public Class AngFan
                                   ByVal vFC As Object, ByVal dSwirlVel As Double, ByVal b2D As Boolean, ByVal b4Fac As Boolean, ByVal bisCW As Boolean)
 
         Dim oFlo As New FloXML74(), ReportFile As Object, FS As Object, CntrCntr As Long, sFileNm As String
-        Dim AngFanPoints As Object, CntrGeom As Long, Swirly As Boolean = False
+        Dim AngFanPoints As Object, CntrGeom As Long, bReport As Boolean = False
         Dim dPi As Double = 3.14159265358979, dAngRad As Double, dCos As Double, dSin As Double, lSrcNum As Long, ctrSrc As Long
         Dim dXCont As Double, dYCont As Double, dZCont As Double, dCuboidX As Double, dCuboidY As Double, dCuboidZ As Double
         Dim dStrtZ As Double, SwirlVel As Object
@@ -443,7 +443,7 @@ Public Class AngFan
         dZCont = dOd * dSin / nStps
         ctrSrc = 0
         AngFanPoints = vDetailedFanPoints(dOd, dDpth, dHD, dAng, nStps, b2D, b4Fac)
-        If Swirly = True Then
+        If bReport = True Then
             FS = CreateObject("Scripting.FileSystemObject")
             sFileNm = "C:\temp\VBTest.csv"
             ReportFile = FS.CreateTextFile(sFileNm, True)
@@ -508,7 +508,7 @@ Public Class AngFan
 
         Next
         If bSwirl = True Then
-            If Swirly = True Then
+            If bReport = True Then
                 sFileNm = "C:\temp\VBTestSwirl.csv"
                 FS = CreateObject("Scripting.FileSystemObject")
                 ReportFile = FS.CreateTextFile(sFileNm, True)
@@ -535,7 +535,7 @@ Public Class AngFan
                     ' aXYZVelQSource writes nothing when a source attribute of this name already
                     ' exists in the document, so earlier values are kept, not replaced.
                     Call aXYZVelQSource(oXML, "Src_" & lSrcNum, SwirlVel(0), SwirlVel(1), SwirlVel(2))
-                    If Swirly = True Then
+                    If bReport = True Then
                         ReportFile.writeline((dCuboidX + 0.5 * dXCont) & "," & (dCuboidY + 0.5 * dYCont) & "," & (dCuboidZ + 0.5 * dZCont) & "," & SwirlVel(0) & "," & SwirlVel(1) & "," & SwirlVel(2))
                     End If
                 End If
@@ -545,7 +545,7 @@ Public Class AngFan
             Next
         End If
 
-        If Swirly = True Then
+        If bReport = True Then
             ReportFile.Close()
             FS = Nothing
         End If

@@ -8,8 +8,8 @@ Public Class FormMain
     ''' </summary>
     Private Sub ButtonCSV_Click(sender As Object, e As EventArgs) Handles ButtonCSV.Click
         OpenFileDialogCSV.ShowDialog()
-        If OpenFileDialogCSV.FileName.ToString.Length > 0 Then
-            TBCSV.Text = OpenFileDialogCSV.FileName.ToString
+        If OpenFileDialogCSV.FileName.Length > 0 Then
+            TBCSV.Text = OpenFileDialogCSV.FileName
         End If
     End Sub
 
@@ -160,7 +160,7 @@ Public Class FormMain
             If SaveFileXML.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             Dim sFloXMLPath As String
-            If SaveFileXML.FileName.ToString.Length > 0 Then
+            If SaveFileXML.FileName.Length > 0 Then
                 'create variable to hold full path of selected FloXML file
                 sFloXMLPath = SaveFileXML.FileName
 
@@ -548,7 +548,7 @@ Public Class FormMain
 
         SaveFileFS.FileName = "ActivateLinearRelaxation"
         If SaveFileFS.ShowDialog() <> DialogResult.OK Then Exit Sub
-        If SaveFileFS.FileName.ToString.Length > 0 Then
+        If SaveFileFS.FileName.Length > 0 Then
             Dim sFloSCRIPTPath As String
 
             'get and parse the file path selected by user in dialog window

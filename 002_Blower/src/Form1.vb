@@ -8,7 +8,7 @@ Public Class Form1
 
     Private Sub BtnCSV_Click(sender As Object, e As EventArgs) Handles BtnCSV.Click
         OpenCSV.ShowDialog()
-        If OpenCSV.FileName.ToString.Length > 0 Then TBCSV.Text = OpenCSV.FileName
+        If OpenCSV.FileName.Length > 0 Then TBCSV.Text = OpenCSV.FileName
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -178,7 +178,7 @@ Public Class Form1
         SaveFloXML.FileName = sXMLNm
         ' Cancelling the save dialog writes nothing.
         If SaveFloXML.ShowDialog() <> DialogResult.OK Then Exit Sub
-        If SaveFloXML.FileName.ToString.Length > 0 Then
+        If SaveFloXML.FileName.Length > 0 Then
             Dim sFullPath As String = SaveFloXML.FileName
             Dim oFile As Object = My.Computer.FileSystem.GetFileInfo(sFullPath)
             ' The model name is the file name up to its first dot, so "a.b.xml" becomes "a".

@@ -26,7 +26,7 @@ Public Class Form1
 
     Private Sub btnCSV_Click(sender As Object, e As EventArgs) Handles btnCSV.Click
         OpenCSV.ShowDialog()
-        If OpenCSV.FileName.ToString().Length > 0 Then
+        If OpenCSV.FileName.Length > 0 Then
             TBCSV.Text = OpenCSV.FileName
             PlotData(TBCSV.Text)
         End If
@@ -424,7 +424,7 @@ Public Class Form1
         Dim fso As Object : fso = CreateObject("Scripting.FileSystemObject")
         Try
             ' First, if the output boxes are "incomplete" of invalid data then (a) bail out and (b) tell the user how to correct the data
-            If TBCSV.Text.ToString.Length > 0 Then
+            If TBCSV.Text.Length > 0 Then
                 ' Both densities must parse before the ratio below can be formed.
                 If IsNumeric(TBSLPlot.Text) And IsNumeric(TBHAPlot.Text) Then
 
@@ -434,7 +434,7 @@ Public Class Form1
                     ' so the code will prompt where the user and data, ... afterall lets not recreate the wheel.
 
                     If SaveCSV.ShowDialog() <> DialogResult.OK Then Exit Sub
-                    If SaveCSV.FileName.ToString().Length > 0 Then
+                    If SaveCSV.FileName.Length > 0 Then
                         sExportPath = SaveCSV.FileName
                         ' Opened with overwrite, so an existing file at this path is replaced.
                         oFile = fso.createtextfile(sExportPath, True)

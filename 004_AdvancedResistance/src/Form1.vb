@@ -3,7 +3,7 @@ Public Class Form1
     'Button Click opens file dialouge box, fits data and returns curve fit output.
     Private Sub btnCSV_Click(sender As Object, e As EventArgs) Handles btnCSV.Click
         OpenCSV.ShowDialog()
-        If OpenCSV.FileName.ToString.Length > 0 Then
+        If OpenCSV.FileName.Length > 0 Then
             TBCSV.Text = OpenCSV.FileName
             Call PlotData(TBCSV.Text)
         End If
@@ -340,7 +340,7 @@ Public Class Form1
             If CDbl(TBX.Text) > 0 And CDbl(TBY.Text) > 0 Then
 
                 If SaveFloXML.ShowDialog() <> DialogResult.OK Then Exit Sub
-                If SaveFloXML.FileName.ToString.Length > 0 Then
+                If SaveFloXML.FileName.Length > 0 Then
                     Dim oFile As Object
                     Dim sXMLPath As String
                     sXMLPath = SaveFloXML.FileName

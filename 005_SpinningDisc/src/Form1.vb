@@ -8,7 +8,7 @@ Public Class Form1
         ' The default file name embeds the typed RPM text, for example "DVD_1600RPM".
         Dim sXmlNm As String = "DVD_" & TBRot.Text & "RPM"
         SaveFloXML.FileName = sXmlNm
-        If SaveFloXML.ShowDialog() = DialogResult.OK AndAlso SaveFloXML.FileName.ToString.Length > 0 Then
+        If SaveFloXML.ShowDialog() = DialogResult.OK AndAlso SaveFloXML.FileName.Length > 0 Then
             Dim sPathAndName As String = SaveFloXML.FileName
             Dim oFI As Object = My.Computer.FileSystem.GetFileInfo(sPathAndName)
             ' The model name is the file name up to its first dot, so "disc.v2.xml" gives "disc".
