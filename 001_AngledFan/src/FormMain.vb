@@ -18,7 +18,7 @@ Public Class FormMain
     ''' direction. Both texts must match the combo items exactly, including "ClockWise". Any other
     ''' text leaves the current image unchanged.
     ''' </summary>
-    Private Function UpdateFanImage()
+    Private Sub UpdateFanImage()
 
         Select Case CBModLvl.Text
 
@@ -72,7 +72,7 @@ Public Class FormMain
                 End If
         End Select
 
-    End Function
+    End Sub
 
     ''' <summary>
     ''' The swirl-only controls are switched together, and the preview is refreshed because swirl
