@@ -26,9 +26,9 @@ Public Class Form1
 
         Dim bUO_In As Boolean
 
-        Dim dCasingLng As Double, dCasingWdth As Double, dCasingHt As Double, dU2M As Double, dInDia As Double,
+        Dim dCasingLng As Double, dCasingWdth As Double, dCasingHt As Double, dU2M As Double, dHubDia As Double,
             X0 As Double, Y0 As Double, dInXOff As Double, dInYOff As Double, dInWdth As Double,
-            dOutWdth As Double, dOutLng As Double, dOutYOff As Double
+            dOutHt As Double, dOutWdth As Double, dOutYOff As Double
         Dim dEncLng As Double, dPwr As Double, iOutletConnectionLevel As Integer
         Dim dZSz As Double, bEnc As Boolean
         Dim sExcl As String, bShr As Boolean
@@ -49,12 +49,12 @@ Public Class Form1
         dCasingHt = CDbl(TBBH.Text)
 
         dInWdth = CDbl(TBIDI.Text)
-        dInDia = CDbl(TBIDH.Text)
+        dHubDia = CDbl(TBIDH.Text)
         dInXOff = CDbl(TBIXO.Text)
         dInYOff = CDbl(TBIYO.Text)
 
-        dOutWdth = CDbl(TBOOH.Text)
-        dOutLng = CDbl(TBOOW.Text)
+        dOutHt = CDbl(TBOOH.Text)
+        dOutWdth = CDbl(TBOOW.Text)
         dOutYOff = CDbl(TBOYO.Text)
 
         dEncLng = CDbl(TBDL.Text)
@@ -65,11 +65,11 @@ Public Class Form1
         dCasingWdth *= dU2M
         dCasingHt *= dU2M
         dInWdth *= dU2M
-        dInDia *= dU2M
+        dHubDia *= dU2M
         dInXOff *= dU2M
         dInYOff *= dU2M
+        dOutHt *= dU2M
         dOutWdth *= dU2M
-        dOutLng *= dU2M
         dOutYOff *= dU2M
         dEncLng *= dU2M
 
@@ -116,12 +116,12 @@ Public Class Form1
         If sExcl = "None" Then
             ' The outlet is on the x = dCasingLng face and centred in z. A 40 mm casing with a
             ' 33.5 mm outlet puts it at 3.25 mm.
-            oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "normal", "x", "high", "constant")
+            oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "normal", "x", "high", "constant")
         Else
             If bShr = True Then
-                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "constant")
+                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "constant")
             Else
-                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutLng, dOutWdth, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "flow_dependent")
+                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "flow_dependent")
             End If
         End If
 
@@ -145,13 +145,13 @@ Public Class Form1
         oFloXML.gRegion(oXML, "Blower Grid", dCasingLng, dCasingWdth, dCasingHt, 0, 0, 0, True, True, False, "Blower-Grid", "Blower-Grid", "Blower-Grid:Z", "Casing")
         ' The inlet-to-hub annulus is split into iSrfcsPerQuad cells. The defaults give (86 - 35)
         ' / 2 / 3 = 8.5 mm.
-        oFloXML.aGridConstraint(oXML, "Blower-Grid", 0, 0.5 * (dInWdth - dInDia) / iSrfcsPerQuad, 0.001, iSrfcsPerQuad, dCasingLng * 0.25)
+        oFloXML.aGridConstraint(oXML, "Blower-Grid", 0, 0.5 * (dInWdth - dHubDia) / iSrfcsPerQuad, 0.001, iSrfcsPerQuad, dCasingLng * 0.25)
         oFloXML.aGridConstraint(oXML, "Blower-Grid:Z", 5, 0, 0.00001, iSrfcsPerQuad, (dCasingLng * 0.1))
 
-        BuildFacetedInlet(oXML, "Casing", iOutletConnectionLevel, dInWdth, dInDia, dCasingHt, 0.5 * dCasingLng + dInXOff, 0.5 * dCasingWdth + dInYOff)
+        BuildFacetedInlet(oXML, "Casing", iOutletConnectionLevel, dInWdth, dHubDia, dCasingHt, 0.5 * dCasingLng + dInXOff, 0.5 * dCasingWdth + dInYOff)
 
         If bEnc = True Then
-            oFloXML.gEnclosure(oXML, "Outlet Duct", dEncLng, dOutLng, dOutWdth, 0.001, "external", True, "", {3, 3, 0, 0, 0, 0}, "", dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutWdth), "Casing", False, False, "", "", "", "")
+            oFloXML.gEnclosure(oXML, "Outlet Duct", dEncLng, dOutWdth, dOutHt, 0.001, "external", True, "", {3, 3, 0, 0, 0, 0}, "", dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), "Casing", False, False, "", "", "", "")
         End If
 
         oXML.save(sXMLPath)
