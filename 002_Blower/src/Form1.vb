@@ -24,14 +24,14 @@ Public Class Form1
         Dim oXML As New DOMDocument60
         Dim oFloXML As New FloXML74
 
-        Dim bUO_In As Boolean
+        Dim bSingleInlet As Boolean
 
         Dim dCasingLng As Double, dCasingWdth As Double, dCasingHt As Double, dU2M As Double, dHubDia As Double,
             X0 As Double, Y0 As Double, dInXOff As Double, dInYOff As Double, dInWdth As Double,
             dOutHt As Double, dOutWdth As Double, dOutYOff As Double
         Dim dEncLng As Double, dPwr As Double, iOutletConnectionLevel As Integer
         Dim dZSz As Double, bEnc As Boolean
-        Dim sExcl As String, bShr As Boolean
+        Dim sMaxVelSide As String, bConstShear As Boolean
 
         Dim dMaxFlow As Double, dMaxPressure As Double
         Dim lRow As Long
@@ -76,17 +76,17 @@ Public Class Form1
         dPwr = CDbl(TBQ.Text)
 
         bEnc = True
-        bUO_In = True
-        bShr = True
-        sExcl = "None"
+        bSingleInlet = True
+        bConstShear = True
+        sMaxVelSide = "None"
 
         ' Check to see if there is an enclosure
         If RBDN.Checked = True Then bEnc = False
-        If CBConfig.Text = "Dual" Then bUO_In = False
-        If RBC.Checked = False Then bShr = False
+        If CBConfig.Text = "Dual" Then bSingleInlet = False
+        If RBC.Checked = False Then bConstShear = False
 
-        If RBL.Checked = True Then sExcl = "low"
-        If RBH.Checked = True Then sExcl = "high"
+        If RBL.Checked = True Then sMaxVelSide = "low"
+        If RBH.Checked = True Then sMaxVelSide = "high"
 
 
         ' ****************** GET COLUMN MAX IN FAN ARRAY ******************
@@ -111,29 +111,29 @@ Public Class Form1
         oXML.loadXML(oFloXML.FTBase_Assembly(sXMLPath, sXMLNm))
 
         oFloXML.gRecirc(oXML, "Blower", dPwr, dMaxPressure, dMaxFlow, oFan, 0, 0, 0, "")
-        ' Uniform leaves sExcl as "None" and gives a normal profile. The shear model matters only
-        ' for Low or High.
-        If sExcl = "None" Then
+        ' Uniform leaves sMaxVelSide as "None" and gives a normal profile. The shear model matters
+        ' only for Low or High.
+        If sMaxVelSide = "None" Then
             ' The outlet is on the x = dCasingLng face and centred in z. A 40 mm casing with a
             ' 33.5 mm outlet puts it at 3.25 mm.
             oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "normal", "x", "high", "constant")
         Else
-            If bShr = True Then
-                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "constant")
+            If bConstShear = True Then
+                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sMaxVelSide, "constant")
             Else
-                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sExcl, "flow_dependent")
+                oFloXML.gSupplyExtract(oXML, "Blower", "Blower Outlet", False, True, True, dOutWdth, dOutHt, dCasingLng, dOutYOff, 0.5 * (dCasingHt - dOutHt), {0, 1, 0, 0, 0, 1, -1, 0, 0}, "sheared", "x", sMaxVelSide, "flow_dependent")
             End If
         End If
 
         ' These coordinates reduce to X0 and Y0 and must stay equal to them so the opening lines
         ' up with the hole.
         oFloXML.gSupplyExtract(oXML, "Blower", "Blower Inlet:1", False, False, True, dInWdth, dInWdth, 0.5 * dCasingLng + dInXOff - 0.5 * dInWdth, 0.5 * dCasingWdth + dInYOff - 0.5 * dInWdth, 2 * dZSz, "", "normal", "x", "high", "constant")
-        If bUO_In = False Then oFloXML.gSupplyExtract(oXML, "Blower", "Blower Inlet:2", False, False, True, dInWdth, dInWdth, 0.5 * dCasingLng + dInXOff - 0.5 * dInWdth, 0.5 * dCasingWdth + dInYOff - 0.5 * dInWdth, dZSz, "", "normal", "x", "high", "constant")
+        If bSingleInlet = False Then oFloXML.gSupplyExtract(oXML, "Blower", "Blower Inlet:2", False, False, True, dInWdth, dInWdth, 0.5 * dCasingLng + dInXOff - 0.5 * dInWdth, 0.5 * dCasingWdth + dInYOff - 0.5 * dInWdth, dZSz, "", "normal", "x", "high", "constant")
 
         oFloXML.gAssembly(oXML, "Casing", 0, 0, 0, "", "Fan Material", False, False, "", "", "", "")
         oFloXML.gCuboid(oXML, "Casing", dCasingLng, dCasingWdth, dCasingHt, 0, 0, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
         oFloXML.gHoleCub(oXML, "Casing", "Blower Inlet", "z_direction", X0, Y0, dInWdth, dInWdth, "open", "enclosure_set", "low_face", dCasingHt, "")
-        If bUO_In = True Then
+        If bSingleInlet = True Then
             oFloXML.gCuboid(oXML, "Casing-Center", dInWdth, dInWdth, 2 * dZSz, X0, Y0, 0, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
         Else
             oFloXML.gCuboid(oXML, "Casing-Center", dInWdth, dInWdth, dZSz, X0, Y0, dZSz, "", 0, "", False, "all", "", "all", "", "", "all", "", "", "", "", "", "Casing", "")
