@@ -19,12 +19,27 @@ Friend Class Dialogs
 
     Private Sub CloseModalWindows(sender As Object, e As EventArgs)
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not oForm.Modal Then Continue For
+            If Not oForm.Modal OrElse Listing(oForm) Then Continue For
             Dim oText As FieldInfo = oForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If oText IsNot Nothing Then Messages.Add(CStr(oText.GetValue(oForm)))
             If bAccept And oText Is Nothing Then oForm.AcceptButton.PerformClick() Else oForm.Close()
         Next
     End Sub
+
+    ''' <summary>
+    ''' Whether Mono's file dialog still lists its folder on a worker thread, which throws, and so
+    ''' ends the test run, when the dialog is closed before it is done.
+    ''' </summary>
+    Private Shared Function Listing(oForm As Form) As Boolean
+        Const iFlags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each oControl As Control In oForm.Controls
+            Dim oVfs As Object = oControl.GetType().GetField("vfs", iFlags)?.GetValue(oControl)
+            If oVfs Is Nothing Then Continue For
+            Dim oWorker = TryCast(oVfs.GetType().GetField("worker", iFlags).GetValue(oVfs), Threading.Thread)
+            If oWorker IsNot Nothing AndAlso oWorker.IsAlive Then Return True
+        Next
+        Return False
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         oTimer.Dispose()
